@@ -1,0 +1,4 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
+<Assembly: InternalsVisibleTo("Managers")> 

@@ -1,0 +1,56 @@
+Partial Class NewMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents mnu_MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents Menu_File As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManagementToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lbl_Status As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents tsmi_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmi_About As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmi_Quit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmi_WQB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cms_Management As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Services_ContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Start_Service As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Set_Auto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutomaticToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManualToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisabledToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GoogleServiceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Processes_ContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents KillProcessToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GoogleProcessToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Software_ContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Uninstall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SilentUninstall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADPanel_ContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SearchEntireDomainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_MMC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_RemoteDesktop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_RemoteAssist As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_Regedit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_VNC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_Reboot As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ds_AllData As System.Data.DataSet
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cms_Reporting As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnui_HTMLReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RTFReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddToFavouritesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cms_Favourites As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tmsi_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbl_PreviousDataFound As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Partial Class NewMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tb_Disks As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Disks As System.Windows.Forms.ListView
+    Friend WithEvents tp_Codecs As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Codecs As System.Windows.Forms.ListView
+    Friend WithEvents tp_UsersGroups As System.Windows.Forms.TabPage
+    Friend WithEvents lv_UsersGroups As System.Windows.Forms.ListView
+    Friend WithEvents tp_Software As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Software As System.Windows.Forms.ListView
+    Friend WithEvents tp_Env As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Env As System.Windows.Forms.ListView
+    Friend WithEvents tp_Updates As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Updates As System.Windows.Forms.ListView
+    Friend WithEvents tp_Processes As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Processes As System.Windows.Forms.ListView
+    Friend WithEvents tp_Services As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Services As System.Windows.Forms.ListView
+    Friend WithEvents tp_Summary As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Summary As System.Windows.Forms.ListView
+    Friend WithEvents tabc_MachineInfo As System.Windows.Forms.TabControl
+    Friend WithEvents cmb_Domainlist As System.Windows.Forms.ComboBox
+    Friend WithEvents tabc_MainTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents tabp_Menu As System.Windows.Forms.TabPage
+    Friend WithEvents tv_OUList As System.Windows.Forms.TreeView
+    Friend WithEvents tabp_XML As System.Windows.Forms.TabPage
+    Friend WithEvents lv_XML As System.Windows.Forms.ListView
+    Friend WithEvents tp_favourites As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Favourites As System.Windows.Forms.ListView
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents RebootToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShutdownToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogoffUserToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tp_Startup As System.Windows.Forms.TabPage
+    Friend WithEvents lv_Startup As System.Windows.Forms.ListView
+    Friend WithEvents cms_Startup As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GoogleThisEntryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LaunchGPEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AdminTasksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnui_SchTasks As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChangeAdministratorPasswordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SynchroniseDescriptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADLocalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LocalADToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportEventLogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ApplicationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SystemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SecurityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

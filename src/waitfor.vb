@@ -1,0 +1,6 @@
+''' <summary>
+''' All behaviour is in the designer: a borderless, centered window with one message label.
+''' </summary>
+Public Class waitfor
+
+End Class
