@@ -19,7 +19,7 @@ Public Class LicencaLibery
     End Function
 
     Public Function IsEnabled() As Boolean
-        Return Date.Now > GetDtAtivacao.AddDays(5)
+        Return Date.Now <= GetDtAtivacao.AddDays(5)
     End Function
 
     Public Function GetDtAtivacao() As Date

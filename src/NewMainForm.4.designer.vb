@@ -15,6 +15,7 @@ Partial Class NewMainForm
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents RemoteConsoleWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageCustomActionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomActionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents tls_Main As System.Windows.Forms.ToolStrip

@@ -559,7 +559,7 @@ Partial Public Class NewMainForm
 
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click, ManageCustomActionsToolStripMenuItem.Click
         Dim frm As New ManageCustomActions
         frm.ShowDialog()
         ' The custom actions menu is found by position, at index 11 of cms_Management. Inserting

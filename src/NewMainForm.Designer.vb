@@ -34,6 +34,7 @@ Partial Class NewMainForm
         Me.CheckForUpdatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmi_About = New System.Windows.Forms.ToolStripMenuItem
         Me.ManageCustomActionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.CustomActionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.tsmi_WQB = New System.Windows.Forms.ToolStripMenuItem
         Me.RTFReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -329,6 +330,7 @@ Partial Class NewMainForm
         '
         'ManagementToolStripMenuItem
         '
+        Me.ManagementToolStripMenuItem.DropDown = Me.cms_Management
         Me.ManagementToolStripMenuItem.Name = "ManagementToolStripMenuItem"
         Me.ManagementToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.M), System.Windows.Forms.Keys)
         Me.ManagementToolStripMenuItem.Size = New System.Drawing.Size(100, 20)
@@ -337,7 +339,7 @@ Partial Class NewMainForm
         'ToolsToolStripMenuItem1
         '
         Me.ToolsToolStripMenuItem1.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.ToolsToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptionsToolStripMenuItem})
+        Me.ToolsToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptionsToolStripMenuItem, Me.ToolStripSeparator3, Me.tsmi_WQB, Me.ManageCustomActionsToolStripMenuItem})
         Me.ToolsToolStripMenuItem1.Name = "ToolsToolStripMenuItem1"
         Me.ToolsToolStripMenuItem1.Size = New System.Drawing.Size(84, 20)
         Me.ToolsToolStripMenuItem1.Text = "&Ferramentas"
@@ -358,7 +360,7 @@ Partial Class NewMainForm
         '
         'cms_Reporting
         '
-        Me.cms_Reporting.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnui_HTMLReport})
+        Me.cms_Reporting.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnui_HTMLReport, Me.RTFReportToolStripMenuItem, Me.ExcelReportToolStripMenuItem})
         Me.cms_Reporting.Name = "cms_Reporting"
         Me.cms_Reporting.OwnerItem = Me.ReportingToolStripMenuItem
         Me.cms_Reporting.Size = New System.Drawing.Size(158, 26)
@@ -372,7 +374,7 @@ Partial Class NewMainForm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmi_Help, Me.ToolStripSeparator2, Me.CheckForUpdatesToolStripMenuItem, Me.tsmi_About})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmi_Help, Me.ToolStripSeparator2, Me.CheckForUpdatesToolStripMenuItem, Me.LinksToolStripMenuItem, Me.tsmi_About})
         Me.Menu_Help.Name = "Menu_Help"
         Me.Menu_Help.Size = New System.Drawing.Size(50, 20)
         Me.Menu_Help.Text = "A&juda"
@@ -407,6 +409,12 @@ Partial Class NewMainForm
         Me.ManageCustomActionsToolStripMenuItem.Name = "ManageCustomActionsToolStripMenuItem"
         Me.ManageCustomActionsToolStripMenuItem.Size = New System.Drawing.Size(209, 22)
         Me.ManageCustomActionsToolStripMenuItem.Text = "Gerenciar Ações"
+        '
+        'CustomActionsToolStripMenuItem
+        '
+        Me.CustomActionsToolStripMenuItem.Name = "CustomActionsToolStripMenuItem"
+        Me.CustomActionsToolStripMenuItem.Size = New System.Drawing.Size(213, 22)
+        Me.CustomActionsToolStripMenuItem.Text = "Ações Personalizadas"
         '
         'ToolStripSeparator3
         '
@@ -461,7 +469,7 @@ Partial Class NewMainForm
         '
         'cms_Management
         '
-        Me.cms_Management.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnui_MMC, Me.mnui_RemoteDesktop, Me.mnui_Regedit, Me.mnui_Reboot})
+        Me.cms_Management.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnui_MMC, Me.mnui_RemoteDesktop, Me.mnui_Regedit, Me.mnui_Reboot, Me.mnui_RemoteAssist, Me.mnui_VNC, Me.LaunchGPEditToolStripMenuItem, Me.RemoteConsoleWindowToolStripMenuItem, Me.AdminTasksToolStripMenuItem, Me.ToolStripSeparator4, Me.AddToFavouritesToolStripMenuItem1, Me.CustomActionsToolStripMenuItem})
         Me.cms_Management.Name = "cms_Management"
         Me.cms_Management.Size = New System.Drawing.Size(211, 92)
         '
@@ -1274,6 +1282,8 @@ Partial Class NewMainForm
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.tabc_MainTabControl.Controls.Add(Me.tabp_Menu)
+        Me.tabc_MainTabControl.Controls.Add(Me.tabp_XML)
+        Me.tabc_MainTabControl.Controls.Add(Me.tp_favourites)
         Me.tabc_MainTabControl.Location = New System.Drawing.Point(3, 36)
         Me.tabc_MainTabControl.Name = "tabc_MainTabControl"
         Me.tabc_MainTabControl.SelectedIndex = 0

@@ -492,8 +492,8 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' <remarks></remarks>
     Public Shared Sub KillProcess(ByVal name As String)
 
-        ' Equals is case-sensitive here, so only the exact text "CSRSS.EXE" is blocked.
-        If name.Equals("CSRSS.EXE") Then
+        ' The name is compared ignoring case, as WMI lists it as "csrss.exe".
+        If name.Equals("CSRSS.EXE", StringComparison.OrdinalIgnoreCase) Then
             MessageBox.Show("CSRSS.EXE é um processo crítico de sistema e não pode ser morto", "Não pode matar", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -785,16 +785,16 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' <param name="target">Name of Computer</param>
     ''' <returns>Boolean to signal true or false</returns>
     ''' <remarks></remarks>
-    Public Shared Function CheckADForMachine(ByVal target As String) As Boolean
+    Public Shared Function CheckADForMachine(ByVal target As String, Optional ByVal searchRoot As String = Nothing) As Boolean
         Dim found As Boolean = False
 
         WriteLog("Procurando no AD por " & target)
         NewMainForm.UpdateStatusStripLabel("Procurando no AD pela máquina, por favor, espere........")
 
         Dim srSearchResult As SearchResultCollection
-        ' This is the domain's naming context, such as "DC=corp,DC=example", so the search covers
-        ' the whole domain.
-        Dim strRoot As String = NewMainForm.RootLDAP.Properties("DefaultNamingContext").Value.ToString
+        ' Without a search root this is the domain's naming context, such as "DC=corp,DC=example",
+        ' so the search covers the whole domain.
+        Dim strRoot As String = If(searchRoot, NewMainForm.RootLDAP.Properties("DefaultNamingContext").Value.ToString)
         ' The escaping makes * ( ) \ in a name match literally instead of being read as filter
         ' syntax.
         srSearchResult = SearchActiveDirectory(strRoot, _
@@ -1132,10 +1132,10 @@ Partial Public NotInheritable Class Non_Form_Routines
 
     Public Shared Sub OpenExplorer(ByVal lv As ListView)
 
-        ' Only rows in groups headed exactly "Shares" or "Mapped Drives" open; a selection is
+        ' Only rows in the summary's share and mapped drive groups open; a selection is
         ' required.
         Select Case lv.SelectedItems(0).Group.Header
-            Case "Shares"
+            Case "Compartilhamentos"
                 Try
                     ' For shares, the row text is the share name on the target. For mapped drives,
                     ' column 1 already holds the full path.
@@ -1143,7 +1143,7 @@ Partial Public NotInheritable Class Non_Form_Routines
                 Catch ex As Exception
                     ShowError("Erro ao abrir caminho")
                 End Try
-            Case "Mapped Drives"
+            Case "Unidades Mapeadas"
                 Try
                     Process.Start("EXPLORER.EXE", lv.SelectedItems(0).SubItems(1).Text)
                 Catch ex As Exception
@@ -1345,8 +1345,8 @@ Partial Public NotInheritable Class Non_Form_Routines
         ' These reads depend on fixed row positions: item 2 of the Active Directory group and item
         ' 4 of the OS group in lv_Summary. Both run before the prompt, so a missing row throws
         ' even if the user would have declined.
-        Dim sADDescription As String = NewMainForm.lv_Summary.Groups("lvg_Active Directory").Items(2).SubItems(1).Text
-        Dim sWMIDescription As String = NewMainForm.lv_Summary.Groups("lvg_OS").Items(4).SubItems(1).Text
+        Dim sADDescription As String = NewMainForm.lv_Summary.Groups("lvg_Diretório Ativo").Items(2).SubItems(1).Text
+        Dim sWMIDescription As String = NewMainForm.lv_Summary.Groups("lvg_Sistema Operacional").Items(4).SubItems(1).Text
         If ConfirmAction("Tem certeza de que quer sincronizar as descrições?") = Windows.Forms.DialogResult.Yes Then
             ' The direction is compared upper-cased, so "to ad" and "To AD" both match.
             Select Case direction.ToUpper(System.Globalization.CultureInfo.CurrentCulture)

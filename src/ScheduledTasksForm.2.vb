@@ -116,19 +116,19 @@ Partial Public Class ScheduledTasksForm
             Dim SelectedRadioButton As RadioButton = GetSelectedRadioButton(Me.gb_TaskType)
             Dim RadioButtonText As String = SelectedRadioButton.Text
 
-            ' The cases match the radio buttons' English text exactly. A button whose text differs
-            ' matches no case, so bln_taskConfigured stays False and the task is not saved.
+            ' The cases match the radio buttons' text exactly. A button whose text differs matches
+            ' no case, so bln_taskConfigured stays False and the task is not saved.
             Select Case RadioButtonText
-                Case "Daily"
+                Case "Diário"
                     CreateDailyTask(task)
 
-                Case "Weekly"
+                Case "Semanal"
                     CreateWeeklyTask(task)
 
-                Case "Monthly"
+                Case "Mensal"
                     CreateMonthlyTask(task)
 
-                Case "Once"
+                Case "Uma Vez"
                     CreateRunOnceTask(task)
 
             End Select

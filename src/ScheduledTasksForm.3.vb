@@ -96,9 +96,9 @@ Partial Public Class ScheduledTasksForm
         ' Controls collection, not numeric order.
         For Each ctl As Control In gb_DaysOfMonth.Controls
             Dim cb As CheckBox = TryCast(ctl, CheckBox)
-            ' Each day box's Text must convert to an integer, or CInt throws. Two boxes with the
-            ' same text add that day twice.
-            If cb IsNot Nothing AndAlso cb.Checked Then Days.Add(CInt(cb.Text))
+            ' Each day box's Text must convert to an integer, or CInt throws, so "Todo dia" is
+            ' skipped. Two boxes with the same text add that day twice.
+            If cb IsNot Nothing AndAlso cb.Checked AndAlso cb IsNot chk_AllDays Then Days.Add(CInt(cb.Text))
         Next
         ' Returns an empty array when no day is checked.
         Return Days.ToArray()
@@ -289,9 +289,9 @@ Partial Public Class ScheduledTasksForm
 
     Private Sub chk_AllDays_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllDays.CheckedChanged
         Dim DayCheckBox As CheckBox = CType(sender, CheckBox)
-        For Each ctl As Control In gb_Months.Controls
+        For Each ctl As Control In gb_DaysOfMonth.Controls
             Dim chk As CheckBox = TryCast(ctl, CheckBox)
-            If chk IsNot Nothing Then
+            If chk IsNot Nothing AndAlso chk IsNot DayCheckBox Then
                 chk.Checked = DayCheckBox.Checked
             End If
         Next

@@ -18,8 +18,8 @@ Public NotInheritable Class SplashScreen 'The Form type must be Not Inheritable.
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Runs on the UI thread while loading. Marquee style ignores Value, so this does not move
-        ' the bar.
-        While NewMainForm.FormIsLoading
+        ' the bar; it stops at Maximum, past which setting Value throws.
+        While NewMainForm.FormIsLoading AndAlso Pb_Splash.Value < Pb_Splash.Maximum
             Pb_Splash.Value = Pb_Splash.Value + 1
         End While
     End Sub

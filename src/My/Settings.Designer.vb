@@ -263,6 +263,374 @@ Namespace My
                 Me("LicenseKey") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property AppConfigured() As Boolean
+            Get
+                Return CType(Me("AppConfigured"),Boolean)
+            End Get
+            Set
+                Me("AppConfigured") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property AutoUpdateCheck() As Boolean
+            Get
+                Return CType(Me("AutoUpdateCheck"),Boolean)
+            End Get
+            Set
+                Me("AutoUpdateCheck") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property DHCPServer() As String
+            Get
+                Return CType(Me("DHCPServer"),String)
+            End Get
+            Set
+                Me("DHCPServer") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property DisplaySplash() As Boolean
+            Get
+                Return CType(Me("DisplaySplash"),Boolean)
+            End Get
+            Set
+                Me("DisplaySplash") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property LogFileFolder() As String
+            Get
+                Return CType(Me("LogFileFolder"),String)
+            End Get
+            Set
+                Me("LogFileFolder") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("PriratorControl.log")>  _
+        Public Property LogFileName() As String
+            Get
+                Return CType(Me("LogFileName"),String)
+            End Get
+            Set
+                Me("LogFileName") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property MachineNamePrefix() As String
+            Get
+                Return CType(Me("MachineNamePrefix"),String)
+            End Get
+            Set
+                Me("MachineNamePrefix") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Proxy() As String
+            Get
+                Return CType(Me("Proxy"),String)
+            End Get
+            Set
+                Me("Proxy") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property ProxyID() As String
+            Get
+                Return CType(Me("ProxyID"),String)
+            End Get
+            Set
+                Me("ProxyID") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property ProxyPassword() As String
+            Get
+                Return CType(Me("ProxyPassword"),String)
+            End Get
+            Set
+                Me("ProxyPassword") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("8080")>  _
+        Public Property ProxyPort() As Integer
+            Get
+                Return CType(Me("ProxyPort"),Integer)
+            End Get
+            Set
+                Me("ProxyPort") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property RemoteExecuteLocation() As String
+            Get
+                Return CType(Me("RemoteExecuteLocation"),String)
+            End Get
+            Set
+                Me("RemoteExecuteLocation") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanAll() As Boolean
+            Get
+                Return CType(Me("ScanAll"),Boolean)
+            End Get
+            Set
+                Me("ScanAll") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanCodecs() As Boolean
+            Get
+                Return CType(Me("ScanCodecs"),Boolean)
+            End Get
+            Set
+                Me("ScanCodecs") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanDisks() As Boolean
+            Get
+                Return CType(Me("ScanDisks"),Boolean)
+            End Get
+            Set
+                Me("ScanDisks") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanEnv() As Boolean
+            Get
+                Return CType(Me("ScanEnv"),Boolean)
+            End Get
+            Set
+                Me("ScanEnv") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanGPOs() As Boolean
+            Get
+                Return CType(Me("ScanGPOs"),Boolean)
+            End Get
+            Set
+                Me("ScanGPOs") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanProcesses() As Boolean
+            Get
+                Return CType(Me("ScanProcesses"),Boolean)
+            End Get
+            Set
+                Me("ScanProcesses") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanServices() As Boolean
+            Get
+                Return CType(Me("ScanServices"),Boolean)
+            End Get
+            Set
+                Me("ScanServices") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanSoftware() As Boolean
+            Get
+                Return CType(Me("ScanSoftware"),Boolean)
+            End Get
+            Set
+                Me("ScanSoftware") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanStartup() As Boolean
+            Get
+                Return CType(Me("ScanStartup"),Boolean)
+            End Get
+            Set
+                Me("ScanStartup") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanUpdates() As Boolean
+            Get
+                Return CType(Me("ScanUpdates"),Boolean)
+            End Get
+            Set
+                Me("ScanUpdates") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanUsers() As Boolean
+            Get
+                Return CType(Me("ScanUsers"),Boolean)
+            End Get
+            Set
+                Me("ScanUsers") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property UseProxy() As Boolean
+            Get
+                Return CType(Me("UseProxy"),Boolean)
+            End Get
+            Set
+                Me("UseProxy") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property VNCEXELocation() As String
+            Get
+                Return CType(Me("VNCEXELocation"),String)
+            End Get
+            Set
+                Me("VNCEXELocation") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("5900")>  _
+        Public Property VNCPort() As Integer
+            Get
+                Return CType(Me("VNCPort"),Integer)
+            End Get
+            Set
+                Me("VNCPort") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("UltraVNC")>  _
+        Public Property VNCVersion() As String
+            Get
+                Return CType(Me("VNCVersion"),String)
+            End Get
+            Set
+                Me("VNCVersion") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property WMIQBLoc() As String
+            Get
+                Return CType(Me("WMIQBLoc"),String)
+            End Get
+            Set
+                Me("WMIQBLoc") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property XMLFileFolder() As String
+            Get
+                Return CType(Me("XMLFileFolder"),String)
+            End Get
+            Set
+                Me("XMLFileFolder") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8731/XManagerLicenseVerify.asmx")>  _
+        Public ReadOnly Property XManager_Verify_License_XManager_LanvaTra_XManagerLicenseVerify() As String
+            Get
+                Return CType(Me("XManager_Verify_License_XManager_LanvaTra_XManagerLicenseVerify"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8731/XManagerLicenseVerify.asmx")>  _
+        Public ReadOnly Property XManager_verify_license_XManager_LanvaTra_LanvaTra() As String
+            Get
+                Return CType(Me("XManager_verify_license_XManager_LanvaTra_LanvaTra"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -79,6 +79,19 @@ Namespace My
             Public Shadows Sub CancelAsync(ByVal userState As Object)
                 MyBase.CancelAsync(userState)
             End Sub
+            
+            Private Function IsLocalFileSystemWebService(ByVal url As String) As Boolean
+                If ((url Is Nothing)  _
+                            OrElse (url Is String.Empty)) Then
+                    Return false
+                End If
+                Dim wsUri As System.Uri = New System.Uri(url)
+                If ((wsUri.Port >= 1024)  _
+                            AndAlso (String.Compare(wsUri.Host, "localHost", System.StringComparison.OrdinalIgnoreCase) = 0)) Then
+                    Return true
+                End If
+                Return false
+            End Function
         End Class
     End Module
 End Namespace
