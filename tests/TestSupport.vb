@@ -1,4 +1,6 @@
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test on one WinForms thread against a fresh copy of the stand-in network
 ''' (stubs/network), with the host-program stand-ins on PATH and the stand-in servers started.
