@@ -1,4 +1,4 @@
-' Stand-in for every host program the code starts (shutdown.exe, mstsc.exe, EXPLORER.EXE, xdg-open, ...): copies of it
+' Stand-in for every host program the code starts (shutdown.exe, mstsc.exe, EXPLORER.EXE, rctrlx.exe, ...): copies of it
 ' carry those names. It appends "<name it was started as> <arguments>" to the file in env var PRIRATOR_HOSTLOG.
 Imports System.IO
 Imports System.Linq
