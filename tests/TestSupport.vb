@@ -61,6 +61,8 @@ Public Module TestSupport
             Dim bin As String = Path.Combine(Network, "bin")
             Run(Path.Combine(repo, "stubs", "HostProgram", "install"), bin)
             Environment.SetEnvironmentVariable("PRIRATOR_NETWORK", Network)
+            ' The program's start sets its log folder; tests do not go through it.
+            XManager.My.Settings.LogFileFolder = Path.Combine(Network, "log")
             Environment.SetEnvironmentVariable("PRIRATOR_HOSTLOG", HostLog)
             Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
             Servers.Start()

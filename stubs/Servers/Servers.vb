@@ -18,7 +18,7 @@ Public Class Servers
 
     Public Shared Sub Start()
         Serve("http://localhost:8731/", "text/xml; charset=utf-8", AddressOf Licence)
-        Serve("http://www.updates.example/", "text/plain", Function(r) File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(Servers).Assembly.Location), "version.txt")).Trim())
+        Serve("http://www.updates.example/", "text/plain", Function(r) File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "version.txt")).Trim())
     End Sub
 
     Public Shared Sub [Stop]()
