@@ -697,8 +697,8 @@ Partial Public NotInheritable Class Non_Form_Routines
                             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                                 Try
                                     ' The HTML stylesheet is read from the Relatorio subfolder,
-                                    ' and the RTF one directly from the startup folder.
-                                    transform.Load(Application.StartupPath & "\Relatorio\XML-HTML.xslt")
+                                    ' and the RTF one directly from the program's folder.
+                                    transform.Load(AppDomain.CurrentDomain.BaseDirectory & "\Relatorio\XML-HTML.xslt")
                                     transform.Transform(xmlfile, .FileName)
                                     Process.Start(.FileName)
                                 Catch ex As Exception
@@ -713,7 +713,7 @@ Partial Public NotInheritable Class Non_Form_Routines
 
                             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                                 Try
-                                    transform.Load(Application.StartupPath & "\XML-RTF.xslt")
+                                    transform.Load(AppDomain.CurrentDomain.BaseDirectory & "\XML-RTF.xslt")
                                     transform.Transform(xmlfile, .FileName)
                                     Process.Start(.FileName)
                                 Catch ex As Exception
@@ -1090,7 +1090,7 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' <remarks></remarks>
     Public Shared Sub DeleteFavourite(ByVal fav As String)
         ' Both the key and the value must exist; otherwise this call or DeleteValue throws.
-        Dim regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Prirator Control\\Favourites\\", True)
+        Dim regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Prirator Control\\Favourites", True)
         regkey.DeleteValue(fav)
         ListViewHandler.GetFavourites()
     End Sub
