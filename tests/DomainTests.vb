@@ -10,7 +10,7 @@ Public Class DomainTests
     Private Shared Function MainForm() As NewMainForm
         Dim form As NewMainForm = XManager.My.MyProject.Forms.NewMainForm
         form.Show()
-        XManager.My.MySettings.Default.XMLFileFolder = Directory.CreateDirectory(Path.Combine(Network, "xml")).FullName
+        XManager.My.Settings.XMLFileFolder = HistoryFolder
         Messages.Clear()
         Return form
     End Function

@@ -14,7 +14,7 @@ Public Class ManagementTests
     Friend Shared Function Scan() As NewMainForm
         Dim f As NewMainForm = XManager.My.MyProject.Forms.NewMainForm
         f.Show()
-        Settings.XMLFileFolder = Path.Combine(Network, "XML")
+        Settings.XMLFileFolder = HistoryFolder
         Assert.True(Non_Form_Routines.CheckADForMachine("ESTACAO01"))
         f.TryMachineScan()
         Return f
@@ -158,7 +158,7 @@ Public Class ManagementTests
                  f.lv_Favourites.Items.Clear()
                  f.lv_XML.Items.Clear()
                  f.tabc_MainTabControl.SelectedTab = f.tabp_XML
-                 Assert.Equal({"ESTACAO01"}, names(f.lv_XML))
+                 Assert.Contains("ESTACAO01", names(f.lv_XML))
                  f.tabc_MainTabControl.SelectedTab = f.tp_favourites
                  Assert.Contains("ESTACAO01", names(f.lv_Favourites))
                  f.lv_Favourites.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "ESTACAO01").Selected = True

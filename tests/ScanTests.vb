@@ -20,7 +20,7 @@ Public Class ScanTests
             Form.Show()
             Application.DoEvents()
         End If
-        XManager.My.Settings.XMLFileFolder = Path.Combine(Network, "xml")
+        XManager.My.Settings.XMLFileFolder = HistoryFolder
         XManager.My.Settings.RemoteExecuteLocation = Path.Combine(Path.GetDirectoryName(New Uri(GetType(NewMainForm).Assembly.CodeBase).LocalPath), "Ferramentas", "RTCRLX", "32", "rctrlx.exe")
         Form.ComputerBeingScanned = "ESTACAO01"
         Form.ComputerBeingScannedLDAPPath = "CN=ESTACAO01,OU=Financeiro,DC=exemplo,DC=local"

@@ -9,6 +9,8 @@
 Public Module TestSupport
     Public Network As String
     Public HostLog As String
+    ''' <summary>The history folder for the tests' scans (the main form sets its own when first shown).</summary>
+    Public HistoryFolder As String
     ''' <summary>Texts of the message boxes shown so far.</summary>
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>Answers for the next message boxes; Yes when none is queued.</summary>
@@ -63,6 +65,7 @@ Public Module TestSupport
             Environment.SetEnvironmentVariable("PRIRATOR_NETWORK", Network)
             ' The program's start sets its log folder; tests do not go through it.
             XManager.My.Settings.LogFileFolder = Path.Combine(Network, "log")
+            HistoryFolder = Directory.CreateDirectory(Path.Combine(Network, "xml")).FullName
             Environment.SetEnvironmentVariable("PRIRATOR_HOSTLOG", HostLog)
             Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
             Servers.Start()
