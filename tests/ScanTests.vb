@@ -247,16 +247,19 @@ Public Class ScanTests
     Public Sub ScanSettingsLoadHiddenTabs()
         OnUi(Sub()
                  Dim s = XManager.My.Settings
-                 s.ScanUsers = True : s.ScanCodecs = True : s.ScanStartup = True : s.ScanGPOs = True
+                 ' The loaders share the wrapper's one searcher, so the codecs worker runs in a scan of its own.
+                 s.ScanUsers = True : s.ScanStartup = True : s.ScanGPOs = True
                  Try
-                     Form.lv_Codecs.Items.Clear()
                      Scan()
-                     Assert.True(WaitFor(Function() Form.lv_Codecs.Items.Count > 0))
                      Assert.Contains("Administradores|EXEMPLO\joao", Rows(Form.lv_UsersGroups))
-                     Assert.Contains("msadp32.acm|6.1.7600.16385|Microsoft ADPCM Audio CODEC|Audio|" & CStr(Management.ManagementDateTimeConverter.ToDateTime("20150302143012.000000-180")), Rows(Form.lv_Codecs))
                      Assert.Equal({"IgfxTray", "Atualizador", "Agenda", "Notas"}, Form.lv_Startup.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
                      Dim gpos = Rows(Form.lv_GPO).Select(Function(r) String.Join("|", r.Split("|"c).Take(2))).ToList()
                      Assert.Equal({"Default Domain Policy|Computer", "Estações - Segurança|Computer", "Local Group Policy|Computer", "Usuários - Mapeamentos|User"}, gpos)
+                     s.ScanUsers = False : s.ScanStartup = False : s.ScanGPOs = False : s.ScanCodecs = True
+                     Form.lv_Codecs.Items.Clear()
+                     Scan()
+                     Assert.True(WaitFor(Function() Form.lv_Codecs.Items.Count > 0))
+                     Assert.Contains("msadp32.acm|6.1.7600.16385|Microsoft ADPCM Audio CODEC|Audio|" & CStr(Management.ManagementDateTimeConverter.ToDateTime("20150302143012.000000-180")), Rows(Form.lv_Codecs))
                  Finally
                      s.ScanUsers = False : s.ScanCodecs = False : s.ScanStartup = False : s.ScanGPOs = False
                  End Try
@@ -270,11 +273,12 @@ Public Class ScanTests
                  Try
                      Scan()
                      Non_Form_Routines.MachineControl("logoff")
-                     s.ScanEnv = True : s.ScanGPOs = True
+                     s.ScanEnv = True
                      Form.lv_Env.Items.Clear()
                      Scan()
                      Assert.Null(Form.LoggedUserSID)
                      Assert.True(WaitFor(Function() Form.lv_Env.Items.Count > 0))
+                     Form.GetGPOInfo()
                      Dim env = Rows(Form.lv_Env)
                      Assert.Contains("ComSpec|%SystemRoot%\system32\cmd.exe|<SYSTEM>|System", env)
                      Assert.Contains("TEMP|%USERPROFILE%\AppData\Local\Temp|EXEMPLO\joao|User", env)
@@ -282,7 +286,7 @@ Public Class ScanTests
                      Assert.DoesNotContain(Rows(Form.lv_Summary), Function(r) r.Contains("Laser-2Andar"))
                      Assert.DoesNotContain(Rows(Form.lv_GPO), Function(r) r.Contains("|User|"))
                  Finally
-                     s.ScanEnv = False : s.ScanGPOs = False
+                     s.ScanEnv = False
                      Instances("Win32_ComputerSystem")(0)("UserName") = "EXEMPLO\joao"
                      StandIn.Computer.Open("ESTACAO01").Save()
                  End Try

@@ -24,13 +24,15 @@ Public Module TestSupport
     Public Sub OnUi(ByVal body As Action)
         Prepare()
         Dim failure As Exception = Nothing
-        host.Invoke(Sub()
-                        Try
-                            body()
-                        Catch ex As Exception
-                            failure = ex
-                        End Try
-                    End Sub)
+        Dim run As IAsyncResult = host.BeginInvoke(Sub()
+                                                       Try
+                                                           body()
+                                                       Catch ex As Exception
+                                                           failure = ex
+                                                       End Try
+                                                   End Sub)
+        ' A body stuck in a dialog nobody answers fails its test instead of hanging the run.
+        If Not run.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException(String.Join(" / ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name & " " & f.Text)))
         If failure IsNot Nothing Then Throw New TargetInvocationException(failure.Message, failure)
     End Sub
 
@@ -84,6 +86,8 @@ Public Module TestSupport
             ui.IsBackground = True
             ui.Start()
             started.WaitOne()
+            ' Mono's test host may not exit while the WinForms thread still has its forms open.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() host.BeginInvoke(New Action(AddressOf Application.Exit)).AsyncWaitHandle.WaitOne(10000)
         End SyncLock
     End Sub
 
