@@ -19,18 +19,20 @@ Partial Public Class NewMainForm
         Visible = False
 
         ' An unlicensed copy continues only if IsEnabled. A licensed copy continues only if its
-        ' serial verifies. Otherwise the form closes and the licence form is shown.
+        ' serial verifies. Otherwise the form closes and the licence form is shown. Load ends the
+        ' form only once the message loop runs: Mono's loop shows the main form after Load and
+        ' fails on a form that Load already closed.
         Dim LicencaCheck As LicencaLibery = New LicencaLibery
         If Not LicencaCheck.IsLicenciado Then
             If Not LicencaCheck.IsEnabled Then
-                Me.Close()
+                AddHandler Shown, Sub() Close()
                 Licenca.Show()
                 Licenca.Focus()
                 Exit Sub
             End If
         Else
             If Not LicencaCheck.VerificarSerial Then
-                Me.Close()
+                AddHandler Shown, Sub() Close()
                 Licenca.Show()
                 Licenca.Focus()
                 Exit Sub
@@ -79,7 +81,7 @@ Partial Public Class NewMainForm
         If My.Application.RunLocal Then
             'We cant use WMI to get information via LPC by specifying the PC name as localhost
             'So we'll exit
-            Me.Close()
+            AddHandler Shown, Sub() Close()
             Shell("taskkill /F /IM Prirator Control.exe")
         Else
             'Network connection detected and is able to target the networks AD
@@ -120,10 +122,10 @@ Partial Public Class NewMainForm
                         TryMachineScan()
                     End If
             End Select
-            ' In silent mode the application exits once the scan is done and the form is never
-            ' shown.
+            ' In silent mode the application exits once the scan is done, when the message loop
+            ' starts (see the licence check above).
             If My.Application.RunSilent Then
-                Application.Exit()
+                AddHandler Shown, Sub() Application.Exit()
             Else
                 StartPosition = FormStartPosition.CenterScreen
                 Activate()

@@ -20,14 +20,42 @@ Public Class StartTests
     ''' </summary>
     <Fact>
     Public Sub SilentScanByAddressWritesTheHistoryAndExits()
-        OnUi(Sub() Environment.SetEnvironmentVariable("PRIRATOR_NETWORK", Network))
-        Dim program As String = New Uri(GetType(NewMainForm).Assembly.CodeBase).LocalPath
-        Dim history As String = Path.Combine(Path.GetDirectoryName(program), "XML", "comp_ESTACAO01.xml")
+        Dim history As String = Path.Combine(Path.GetDirectoryName(Program()), "XML", "comp_ESTACAO01.xml")
         If File.Exists(history) Then File.Delete(history)
-        Using run As Process = Process.Start(New ProcessStartInfo("mono", """" & program & """ /ip 127.0.0.2 /silent") With {.UseShellExecute = False})
+        Using run As Process = Start("/ip 127.0.0.2 /silent")
             Assert.True(run.WaitForExit(60000))
+            Assert.Equal(0, run.ExitCode)
         End Using
         Assert.Contains("ESTACAO01", File.ReadAllText(history))
     End Sub
+
+    ''' <summary>An expired trial ends the main form and leaves the licence form open.</summary>
+    <Fact>
+    Public Sub ExpiredTrialShowsTheLicenceFormAndLives()
+        Dim started As String = GetSetting("Prirator Control", "License", "DtAtivacao")
+        SaveSetting("Prirator Control", "License", "Licenciado", "False")
+        SaveSetting("Prirator Control", "License", "DtAtivacao", Date.Now.AddDays(-6).ToString)
+        Dim run As Process = Start(String.Empty)
+        Dim licence As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""^Prirator Control - Licen""") With {.UseShellExecute = False})
+        Try
+            Assert.True(licence.WaitForExit(60000))
+            Thread.Sleep(2000)
+            Assert.False(run.HasExited)
+        Finally
+            If Not licence.HasExited Then licence.Kill()
+            If Not run.HasExited Then run.Kill()
+            SaveSetting("Prirator Control", "License", "DtAtivacao", If(started = String.Empty, Date.Now.ToString, started))
+        End Try
+    End Sub
+
+    Private Shared Function Program() As String
+        Return New Uri(GetType(NewMainForm).Assembly.CodeBase).LocalPath
+    End Function
+
+    ''' <summary>Runs the program as its own process on the tests' stand-in network.</summary>
+    Private Shared Function Start(ByVal arguments As String) As Process
+        OnUi(Sub() Environment.SetEnvironmentVariable("PRIRATOR_NETWORK", Network))
+        Return Process.Start(New ProcessStartInfo("mono", """" & Program() & """ " & arguments) With {.UseShellExecute = False})
+    End Function
 
 End Class

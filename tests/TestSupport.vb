@@ -65,8 +65,10 @@ Public Module TestSupport
             Dim bin As String = Path.Combine(Network, "bin")
             Run(Path.Combine(repo, "stubs", "HostProgram", "install"), bin)
             Environment.SetEnvironmentVariable("PRIRATOR_NETWORK", Network)
-            ' The program's start sets its log folder; tests do not go through it.
+            ' The program's start sets its log folder and makes its folder in the user's application
+            ' data; tests do not go through it.
             XManager.My.Settings.LogFileFolder = Path.Combine(Network, "log")
+            Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Prirator Control"))
             HistoryFolder = Directory.CreateDirectory(Path.Combine(Network, "xml")).FullName
             Environment.SetEnvironmentVariable("PRIRATOR_HOSTLOG", HostLog)
             Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
