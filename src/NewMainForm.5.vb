@@ -27,7 +27,7 @@ Partial Public Class NewMainForm
     End Sub
 
     Private Sub ScheduledTask_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_CreateScheduledTask.Click, mnui_SchTasks.Click
-        ScheduledTasksForm.Show()
+        ScheduledTasksForm.ShowDialog()
     End Sub
 
     Private Sub btn_Requery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Requery.Click
@@ -215,7 +215,7 @@ Partial Public Class NewMainForm
     End Sub
 
     Private Sub apply_uuid_Click(ByVal sender As Object, ByVal e As EventArgs) Handles apply_uuid.Click
-        ApplyAssetProperty(WW.UUIDInfo, "UUID", g_uuid.Text)
+        ApplyAssetProperty(WW.UUIDInfo, "UUID", uuid_field.Text)
     End Sub
 
     ''' <summary>

@@ -1051,6 +1051,11 @@ Partial Class NewMainForm
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Updates)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Software)
         Me.tabc_MachineInfo.Controls.Add(Me.tb_Disks)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_Env)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_UsersGroups)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_Codecs)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_Startup)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_GPO)
         Me.tabc_MachineInfo.Controls.Add(Me.tb_Patrimony)
         Me.tabc_MachineInfo.Enabled = False
         Me.tabc_MachineInfo.Location = New System.Drawing.Point(410, 0)

@@ -1067,9 +1067,7 @@ Partial Public NotInheritable Class Non_Form_Routines
             Try
 
                 ' Each value name is a computer name and its data is that computer's LDAP path.
-                ' Item throws if the computer has no entry in LdapPathDictionary; that error is
-                ' caught and shown.
-                regkey.SetValue(NewMainForm.ComputerBeingScanned, NewMainForm.LdapPathDictionary.Item(NewMainForm.ComputerBeingScanned))
+                regkey.SetValue(NewMainForm.ComputerBeingScanned, NewMainForm.ComputerBeingScannedLDAPPath)
 
                 regkey.Close()
             Catch ex As Exception

@@ -378,6 +378,7 @@ Partial Class OptionsForm
         '
         Me.tbctrl_Options.Controls.Add(Me.tp_opt_WMI)
         Me.tbctrl_Options.Controls.Add(Me.tp_opt_FileLocations)
+        Me.tbctrl_Options.Controls.Add(Me.tp_opt_VNC)
         Me.tbctrl_Options.Controls.Add(Me.tp_Proxy)
         Me.tbctrl_Options.Location = New System.Drawing.Point(12, 12)
         Me.tbctrl_Options.Name = "tbctrl_Options"

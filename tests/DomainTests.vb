@@ -156,4 +156,21 @@ Public Class DomainTests
                  Assert.Contains("Computador: Nome Computador | ESTACAO01", Rows(form.lv_Summary))
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AComputerFoundBySearchIsAddedToTheFavouritesWithItsPath()
+        OnUi(Sub()
+                 Dim form As NewMainForm = MainForm()
+                 ChooseDomain(form)
+                 Click(form, form.tv_OUList.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Financeiro"))
+                 AnswerInputBox("estacao01")
+                 form.SearchEntireDomainToolStripMenuItem.PerformClick()
+                 form.AddToFavouritesToolStripMenuItem1.PerformClick()
+                 Assert.Empty(Messages)
+                 Using favourites = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Prirator Control\\Favourites", True)
+                     Assert.Equal(Estacao01DN, favourites.GetValue(form.ComputerBeingScanned))
+                     favourites.DeleteValue(form.ComputerBeingScanned)
+                 End Using
+             End Sub)
+    End Sub
 End Class

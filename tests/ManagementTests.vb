@@ -57,7 +57,9 @@ Public Class ManagementTests
                  Assert.NotEqual(old, f.g_uuid.Text)
                  f.Button2.PerformClick()
                  Assert.Equal(f.g_uuid.Text, Clipboard.GetText())
-                 Dim uuid As String = f.g_uuid.Text
+                 ' Apply writes the UUID typed into its own box, not the generated one.
+                 Dim uuid As String = "4C4C4544-0000-1111-2222-333344445555"
+                 f.uuid_field.Text = uuid
                  f.assettag_field.Text = "PAT-900001"
                  f.serialnumber_field.Text = "SN-900001"
                  f.apply_assettag.PerformClick()
@@ -69,7 +71,7 @@ Public Class ManagementTests
                  f.tabc_MachineInfo.SelectedTab = f.tb_Patrimony
                  f.assettag_field.Text = "PAT-004512"
                  f.serialnumber_field.Text = "7XK2Q1S"
-                 f.g_uuid.Text = "4C4C4544-0058-4B10-8032-B7C04F315331"
+                 f.uuid_field.Text = "4C4C4544-0058-4B10-8032-B7C04F315331"
                  f.apply_assettag.PerformClick()
                  f.apply_serialnumber.PerformClick()
                  f.apply_uuid.PerformClick()
@@ -90,9 +92,6 @@ Public Class ManagementTests
                  starts(f.btn_GPEdit, "gpedit.msc /gpcomputer:ESTACAO01")
                  starts(f.RemoteConsoleWindowToolStripMenuItem, "rctrlx.exe ESTACAO01 /i /d /s /app cmd.exe")
                  starts(f.ShutdownToolStripMenuItem, "shutdown.exe -s -m \ESTACAO01 -c ""Windows está desligando"" -t 1")
-                 f.btn_CreateScheduledTask.PerformClick()
-                 Assert.True(XManager.My.MyProject.Forms.ScheduledTasksForm.Visible)
-                 XManager.My.MyProject.Forms.ScheduledTasksForm.Close()
              End Sub)
     End Sub
 
@@ -168,12 +167,15 @@ Public Class ManagementTests
     End Sub
 
     <Fact>
-    Public Sub OptionsOkSavesTheSettingsOnceThePasswordsMatch()
+    Public Sub OptionsOkSavesTheSettingsOnceThePasswordsMatchAndTheVncViewerStarts()
         OnUi(Sub()
                  Dim f As NewMainForm = Scan()
                  Dim s As XManager.My.MySettings = Settings
                  Dim before As Dictionary(Of String, Object) = s.PropertyValues.Cast(Of Configuration.SettingsPropertyValue)().ToDictionary(Function(p) p.Name, Function(p) p.PropertyValue)
+                 Dim vncTabPlaced As Boolean
                  WhenOpen(Of OptionsForm)(Sub(d)
+                                              vncTabPlaced = d.tbctrl_Options.TabPages.Contains(d.tp_opt_VNC)
+                                              d.txt_VncViewerLoc.Text = Path.Combine(Network, "bin", "vncviewer.exe")
                                               d.txt_VNCPort.Text = "5999"
                                               d.tb_WMIPassConfirm.Text = "x"
                                               d.btn_OptionsOK.PerformClick()
@@ -184,6 +186,9 @@ Public Class ManagementTests
                  Assert.Contains("WMI Passwords do not match.  Please ensure you have entered them correctly.", Messages)
                  s.Reload()
                  Assert.Equal(5999, s.VNCPort)
+                 Assert.True(vncTabPlaced)
+                 f.mnui_VNC.PerformClick()
+                 Assert.True(WaitFor(Function() HostCalls().Contains("vncviewer.exe ESTACAO01::5999")), HostCalls())
                  ' Leave no saved settings behind for later runs, and the values this run had.
                  s.Reset()
                  For Each p In before

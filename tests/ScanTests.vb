@@ -292,4 +292,27 @@ Public Class ScanTests
                  End Try
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Tabs 6 to 10 are environment, users and groups, codecs, startup items and GPOs, with the asset
+    ''' tab after them; the startup items load when their tab opens, and an entry is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub MachineInfoTabsLoadWhenOpenedAndAStartupEntryIsDeleted()
+        Dim saved = {"wmi.xml", "registry.xml"}.Select(Function(n) Path.Combine(Network, "computers", "ESTACAO01", n)).ToDictionary(Function(p) p, Function(p) File.ReadAllBytes(p))
+        OnUi(Sub()
+                 Try
+                     Scan()
+                     Assert.Equal({Form.tp_Env, Form.tp_UsersGroups, Form.tp_Codecs, Form.tp_Startup, Form.tp_GPO, Form.tb_Patrimony}, Form.tabc_MachineInfo.TabPages.Cast(Of TabPage)().Skip(6))
+                     Assert.Equal({"IgfxTray", "Atualizador", "Agenda", "Notas"}, OpenTab(9, Form.lv_Startup).Select(Function(r) r.Split("|"c)(0)))
+                     SelectRow(Form.lv_Startup, "Atualizador")
+                     Form.DeleteToolStripMenuItem1.PerformClick()
+                     Assert.Equal({"IgfxTray", "Agenda", "Notas"}, Form.lv_Startup.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                 Finally
+                     For Each file In saved
+                         IO.File.WriteAllBytes(file.Key, file.Value)
+                     Next
+                 End Try
+             End Sub)
+    End Sub
 End Class

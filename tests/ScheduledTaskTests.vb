@@ -26,24 +26,36 @@ Public Class ScheduledTaskTests
     ''' </summary>
     Private Function Create(name As String, type As String, time As TimeSpan, Optional fill As Action(Of ScheduledTasksForm) = Nothing) As TaskScheduler.Task
         OnUi(Sub()
+                 ManagementTests.WhenOpen(Of ScheduledTasksForm)(Sub(f)
+                                                                     f.txt_Description.Text = name
+                                                                     f.txt_CommandToRun.Text = "C:\Windows\system32\cmd.exe"
+                                                                     f.dtp_SchTaskStart.Value = Start
+                                                                     f.dtp_StartTime.Value = Date.Today + time
+                                                                     f.gb_TaskType.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = type).Checked = True
+                                                                     If fill IsNot Nothing Then fill(f)
+                                                                     f.btn_CreateTask.PerformClick()
+                                                                     Listed = f.lv_Output.Items.Cast(Of ListViewItem)().ToDictionary(Function(i) i.Text, Function(i) i.SubItems(1).Text)
+                                                                 End Sub)
                  Scanned().btn_CreateScheduledTask.PerformClick()
-                 Dim f As ScheduledTasksForm = XManager.My.MyProject.Forms.ScheduledTasksForm
-                 Try
-                     Assert.True(f.Visible)
-                     f.txt_Description.Text = name
-                     f.txt_CommandToRun.Text = "C:\Windows\system32\cmd.exe"
-                     f.dtp_SchTaskStart.Value = Start
-                     f.dtp_StartTime.Value = Date.Today + time
-                     f.gb_TaskType.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = type).Checked = True
-                     If fill IsNot Nothing Then fill(f)
-                     f.btn_CreateTask.PerformClick()
-                     Listed = f.lv_Output.Items.Cast(Of ListViewItem)().ToDictionary(Function(i) i.Text, Function(i) i.SubItems(1).Text)
-                 Finally
-                     f.Close()
-                 End Try
+                 ' A closed dialog keeps its values; each test starts from a new form.
+                 XManager.My.MyProject.Forms.ScheduledTasksForm = Nothing
              End Sub)
         Return New TaskScheduler.ScheduledTasks("\\ESTACAO01").OpenTask(name)
     End Function
+
+    ''' <summary>The form is a dialog over the main window (its Cancelar is the dialog's cancel button).</summary>
+    <Fact>
+    Public Sub FormOpensAsADialog()
+        Dim modal As Boolean
+        OnUi(Sub()
+                 ManagementTests.WhenOpen(Of ScheduledTasksForm)(Sub(f)
+                                                                     modal = f.Modal
+                                                                     f.btn_Cancel.PerformClick()
+                                                                 End Sub)
+                 Scanned().btn_CreateScheduledTask.PerformClick()
+             End Sub)
+        Assert.True(modal)
+    End Sub
 
     <Fact>
     Public Sub RunOnceTaskIsSavedAndListedWithItsRun()
