@@ -12,12 +12,17 @@ Public Class ReportTests
                  f.mnui_HTMLReport.PerformClick()
                  NextFileName = rtf
                  f.RTFReportToolStripMenuItem.PerformClick()
-                 For Each report In {File.ReadAllText(html), File.ReadAllText(rtf)}
+                 ' The RTF file is windows-1252 without a byte-order mark, as its header says.
+                 Dim rtfText As String = Text.Encoding.GetEncoding(1252).GetString(File.ReadAllBytes(rtf))
+                 For Each report In {File.ReadAllText(html), rtfText}
                      Assert.Contains("ESTACAO01", report)
                      Assert.Contains("EX-7010 Desktop", report)
+                     Assert.Contains("Diretório Ativo", report)
+                     Assert.DoesNotContain("_x0020_", report)
                  Next
                  Assert.Contains("<td>Modelo</td>", File.ReadAllText(html))
-                 Assert.StartsWith("{\rtf1", File.ReadAllText(rtf))
+                 Assert.StartsWith("{\rtf1\ansi\ansicpg1252", rtfText)
+                 Assert.Contains("\\\\servidor\\dados\tab", rtfText)
              End Sub)
     End Sub
 
@@ -34,6 +39,10 @@ Public Class ReportTests
                  Assert.Equal(f.lv_Summary.Columns(0).Text, sheet.Range("a1").Value)
                  Assert.Equal("Nome Computador", sheet.Range("a2").Value)
                  Assert.Equal("ESTACAO01", sheet.Range("b2").Value)
+                 ' The shown workbook is left where a run can read it.
+                 Dim shown As String() = File.ReadAllLines(Path.Combine(Network, "excel.txt"))
+                 Assert.Equal(expected, shown.Where(Function(l) l.StartsWith("lv_") OrElse l = "Sheet1").ToArray())
+                 Assert.Contains("Nome Computador" & vbTab & "ESTACAO01", shown)
              End Sub)
     End Sub
 

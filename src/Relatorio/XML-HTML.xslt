@@ -8,7 +8,7 @@
       <head><title>Prirator Control</title></head>
       <body>
         <xsl:for-each select="/*/*[generate-id() = generate-id(key('table', name())[1])]">
-          <h2><xsl:value-of select="name()"/></h2>
+          <h2><xsl:call-template name="title"/></h2>
           <table border="1">
             <xsl:for-each select="key('table', name())">
               <tr>
@@ -19,5 +19,16 @@
         </xsl:for-each>
       </body>
     </html>
+  </xsl:template>
+  <!-- The table's name with its spaces: the history file stores them as _x0020_. -->
+  <xsl:template name="title">
+    <xsl:param name="name" select="name()"/>
+    <xsl:choose>
+      <xsl:when test="contains($name, '_x0020_')">
+        <xsl:value-of select="concat(substring-before($name, '_x0020_'), ' ')"/>
+        <xsl:call-template name="title"><xsl:with-param name="name" select="substring-after($name, '_x0020_')"/></xsl:call-template>
+      </xsl:when>
+      <xsl:otherwise><xsl:value-of select="$name"/></xsl:otherwise>
+    </xsl:choose>
   </xsl:template>
 </xsl:stylesheet>

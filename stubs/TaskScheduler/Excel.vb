@@ -1,16 +1,34 @@
 ' Stand-in for the spreadsheet program's automation library (Microsoft.Office.Interop.Excel): workbooks, sheets and
-' cells live in memory only, so a caller can read them back (Application.Last, Workbooks(1), Worksheets("name"), Range("a1")).
+' cells live in memory, so a caller can read them back (Application.Last, Workbooks(1), Worksheets("name"), Range("a1")).
+' A Visible application shows its workbooks the plainest way: after each change it writes every sheet, its name on a
+' line and then its rows as tab-separated text, to excel.txt in the stand-in network's folder (PRIRATOR_NETWORK).
 Imports System.Collections.Generic
+Imports System.IO
+Imports System.Linq
+Imports System.Text.RegularExpressions
 
 Namespace Microsoft.Office.Interop.Excel
     Public Class Application
         Public Shared Property Last As Application   ' the last one created
         Public Property Visible As Boolean
         Public Property DisplayAlerts As Boolean = True
-        Public ReadOnly Property Workbooks As New Workbooks
+        Public ReadOnly Property Workbooks As Workbooks
 
         Public Sub New()
             Last = Me
+            Workbooks = New Workbooks(Me)
+        End Sub
+
+        Friend Sub Show()
+            Dim net = Environment.GetEnvironmentVariable("PRIRATOR_NETWORK")
+            If Not Visible OrElse String.IsNullOrEmpty(net) Then Return
+            Dim text As New Text.StringBuilder
+            For b = 1 To Workbooks.Count
+                For s = 1 To Workbooks(b).Worksheets.Count
+                    Workbooks(b).Worksheets(s).Write(text)
+                Next
+            Next
+            File.WriteAllText(Path.Combine(net, "excel.txt"), text.ToString())
         End Sub
 
         Public ReadOnly Property ActiveWorkbook As _Workbook
@@ -33,11 +51,16 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Workbooks
+        Private ReadOnly App As Application
         Private ReadOnly Books As New List(Of _Workbook)
         Friend Active As _Workbook
 
+        Friend Sub New(app As Application)
+            Me.App = app
+        End Sub
+
         Public Function Add() As _Workbook
-            Active = New _Workbook
+            Active = New _Workbook(App)
             Books.Add(Active)
             Return Active
         End Function
@@ -57,10 +80,12 @@ Namespace Microsoft.Office.Interop.Excel
 
     ' A new workbook holds one sheet, "Sheet1".
     Public Class _Workbook
+        Friend ReadOnly App As Application
         Public Property ActiveSheet As Worksheet
         Public ReadOnly Property Worksheets As Sheets
 
-        Public Sub New()
+        Friend Sub New(app As Application)
+            Me.App = app
             Worksheets = New Sheets(Me)
             Worksheets.Add()
         End Sub
@@ -113,14 +138,36 @@ Namespace Microsoft.Office.Interop.Excel
         ' One cell by address, e.g. "b2".
         Public ReadOnly Property Range(cell As String) As Range
             Get
-                If Not Map.ContainsKey(cell) Then Map(cell) = New Range
+                If Not Map.ContainsKey(cell) Then Map(cell) = New Range With {.App = Book.App}
                 Return Map(cell)
             End Get
         End Property
+
+        ' Its name, then a line of tab-separated values for each row (columns a, b, ... aa, ab, ...).
+        Friend Sub Write(text As Text.StringBuilder)
+            text.AppendLine(Name)
+            Dim cells = Map.Select(Function(c) Regex.Match(c.Key.ToLower(), "^([a-z]+)(\d+)$")).Where(Function(m) m.Success).
+                ToDictionary(Function(m) Tuple.Create(CInt(m.Groups(2).Value), m.Groups(1).Value.Aggregate(0, Function(n, ch) n * 26 + AscW(ch) - 96)), Function(m) Map(m.Value).Value)
+            If cells.Count = 0 Then Return
+            For row = 1 To cells.Keys.Max(Function(k) k.Item1)
+                text.AppendLine(String.Join(vbTab, Enumerable.Range(1, cells.Keys.Max(Function(k) k.Item2)).Select(Function(col) If(cells.ContainsKey(Tuple.Create(row, col)), CStr(cells(Tuple.Create(row, col))), ""))))
+            Next
+        End Sub
     End Class
 
     Public Class Range
+        Friend App As Application
+        Private _value As Object
+
         Public Property Value As Object
+            Get
+                Return _value
+            End Get
+            Set(value As Object)
+                _value = value
+                If App IsNot Nothing Then App.Show()
+            End Set
+        End Property
         Public ReadOnly Property Font As New Font
         Public ReadOnly Property Interior As New Interior
 
