@@ -27,7 +27,8 @@ Partial Public Class NewMainForm
     End Sub
 
     Private Sub ScheduledTask_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_CreateScheduledTask.Click, mnui_SchTasks.Click
-        ScheduledTasksForm.ShowDialog()
+        Dim frm As New ScheduledTasksForm
+        frm.ShowDialog()
     End Sub
 
     Private Sub btn_Requery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Requery.Click

@@ -37,8 +37,6 @@ Public Class ScheduledTaskTests
                                                                      Listed = f.lv_Output.Items.Cast(Of ListViewItem)().ToDictionary(Function(i) i.Text, Function(i) i.SubItems(1).Text)
                                                                  End Sub)
                  Scanned().btn_CreateScheduledTask.PerformClick()
-                 ' A closed dialog keeps its values; each test starts from a new form.
-                 XManager.My.MyProject.Forms.ScheduledTasksForm = Nothing
              End Sub)
         Return New TaskScheduler.ScheduledTasks("\\ESTACAO01").OpenTask(name)
     End Function

@@ -146,11 +146,16 @@ Namespace Microsoft.Office.Interop.Excel
         ' Its name, then a line of tab-separated values for each row (columns a, b, ... aa, ab, ...).
         Friend Sub Write(text As Text.StringBuilder)
             text.AppendLine(Name)
-            Dim cells = Map.Select(Function(c) Regex.Match(c.Key.ToLower(), "^([a-z]+)(\d+)$")).Where(Function(m) m.Success).
-                ToDictionary(Function(m) Tuple.Create(CInt(m.Groups(2).Value), m.Groups(1).Value.Aggregate(0, Function(n, ch) n * 26 + AscW(ch) - 96)), Function(m) Map(m.Value).Value)
+            Dim cells As New Dictionary(Of Tuple(Of Integer, Integer), Object)
+            For Each cell In Map
+                Dim address = Regex.Match(cell.Key.ToLower(), "^([a-z]+)(\d+)$")
+                Dim col = address.Groups(1).Value.Aggregate(0, Function(n, ch) n * 26 + AscW(ch) - 96)
+                cells(Tuple.Create(CInt(address.Groups(2).Value), col)) = cell.Value.Value
+            Next
             If cells.Count = 0 Then Return
+            Dim cols = cells.Keys.Max(Function(k) k.Item2)
             For row = 1 To cells.Keys.Max(Function(k) k.Item1)
-                text.AppendLine(String.Join(vbTab, Enumerable.Range(1, cells.Keys.Max(Function(k) k.Item2)).Select(Function(col) If(cells.ContainsKey(Tuple.Create(row, col)), CStr(cells(Tuple.Create(row, col))), ""))))
+                text.AppendLine(String.Join(vbTab, Enumerable.Range(1, cols).Select(Function(col) If(cells.ContainsKey(Tuple.Create(row, col)), CStr(cells(Tuple.Create(row, col))), ""))))
             Next
         End Sub
     End Class
