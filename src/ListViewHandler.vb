@@ -69,7 +69,7 @@ Public NotInheritable Class ListViewHandler
                 Case "lv_software"
                     Select Case col.Column
                         Case 3
-                            .ListViewItemSorter = New ListViewItemComparer(col.Column, ListViewColumnDataType.Date)
+                            .ListViewItemSorter = New ListViewItemComparer(col.Column, ListViewColumnDataType.String)
                         Case Else
                             .ListViewItemSorter = New ListViewItemComparer(col.Column, ListViewColumnDataType.String)
                     End Select
@@ -280,8 +280,10 @@ Public NotInheritable Class ListViewHandler
             .Name = "lvg_" & groupname
             .Header = groupname
         End With
-        If lv.Groups.Item(groupname) Is Nothing Then
+        If lv.Groups.Item(lvg.Name) Is Nothing Then
             lv.Groups.Add(lvg)
+        Else
+            lvg = lv.Groups.Item(lvg.Name)
         End If
         Return lvg
     End Function    'CreateGroup
@@ -327,11 +329,9 @@ Public NotInheritable Class ListViewHandler
                     .UseItemStyleForSubItems = False
                     Try
                         ' The export adds "icon" as the last column, so the icon key also becomes
-                        ' a trailing subitem with no header. A DBNull cell makes CStr throw. The
-                        ' catch then drops the rest of that row's cells, but the item is still
-                        ' added.
+                        ' a trailing subitem with no header. A DBNull cell becomes an empty text.
                         For cols As Integer = 1 To dt.Columns.Count - 1
-                            .SubItems.Add(CStr(row.Item(cols)))
+                            .SubItems.Add(row.Item(cols).ToString)
                         Next
                     Catch ex As Exception
                     End Try
@@ -460,8 +460,8 @@ Public NotInheritable Class ListViewHandler
     ''' <param name="lvg">ListviewGroup to loop items of</param>
     ''' <remarks></remarks>
     Private Shared Sub ExportLVGroup(ByVal lv As ListView, ByVal lvg As ListViewGroup)
-        ' Throws DuplicateNameException if ds_AllData already holds a table with this header. This
-        ' path does not remove the table first.
+        ' Tables.Add throws on a duplicate name, so the old table is removed first.
+        If NewMainForm.ds_AllData.Tables.Contains(lvg.Header) Then NewMainForm.ds_AllData.Tables.Remove(lvg.Header)
         Dim dt As DataTable = NewMainForm.ds_AllData.Tables.Add(lvg.Header)
         Dim dr As DataRow
         With dt.Columns
@@ -555,8 +555,9 @@ Public NotInheritable Class ListViewHandler
                 AddListViewItem(NewMainForm.lv_Favourites, "ico_computer", name, String.Empty)
             Next
         Else
-            regKeyhklm.CreateSubKey("Software\\Prirator Control\\Favourites")
+            regKeyhklm.CreateSubKey("Software\\Prirator Control\\Favourites").Close()
         End If
+        If regKeyhklmOpenSubKey IsNot Nothing Then regKeyhklmOpenSubKey.Close()
         regKeyhklm = Nothing
     End Sub
 #End Region

@@ -42,8 +42,10 @@ Public Class ManageCustomActions
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
 
         ' While only the placeholder row is listed nothing is written, so that row never reaches
-        ' the file.
-        If Not NoActionsDefined Then
+        ' the file; a file left from deleted actions is removed.
+        If NoActionsDefined Then
+            If IO.File.Exists(NewMainForm.CustomActionXMLFile) Then IO.File.Delete(NewMainForm.CustomActionXMLFile)
+        Else
             Dim ds As New DataSet
             With ds
                 ' Invariant culture keeps the written file independent of the user's regional
@@ -180,9 +182,10 @@ Public Class ManageCustomActions
 
     Private Sub lv_CAItems_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lv_CAItems.ItemSelectionChanged
 
-        ' Editing acts only on the first selected item, so it is disabled for multiple selections.
-        ' An empty selection is caught by the guard in btn_ChangeCA_Click.
-        If Me.lv_CAItems.SelectedItems.Count > 1 Then
+        ' Editing acts only on the first selected item, so it is disabled for multiple selections
+        ' and for the placeholder row. An empty selection is caught by the guard in
+        ' btn_ChangeCA_Click.
+        If Me.lv_CAItems.SelectedItems.Count > 1 OrElse NoActionsDefined Then
             Me.btn_ChangeCA.Enabled = False
         Else
             Me.btn_ChangeCA.Enabled = True

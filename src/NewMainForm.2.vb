@@ -82,7 +82,7 @@ Partial Public Class NewMainForm
             'We cant use WMI to get information via LPC by specifying the PC name as localhost
             'So we'll exit
             AddHandler Shown, Sub() Close()
-            Shell("taskkill /F /IM Prirator Control.exe")
+            Shell("taskkill /F /IM ""Prirator Control.exe""")
         Else
             'Network connection detected and is able to target the networks AD
             MenuItemControl("disable")

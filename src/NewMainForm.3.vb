@@ -59,6 +59,7 @@ Partial Public Class NewMainForm
             If Not File.Exists("\\" & computername & "\c$\Program Files (x86)\Prirator Control\Prirator Control.exe") And Not File.Exists("\\" & computername & "\c$\Program Files\Prirator Control\Prirator Control.exe") Then
                 MsgBox("Gerenciamento Remoto indisponível, sistema não possuí Prirator Control instalado.", MsgBoxStyle.Information, "Aviso")
                 Application.Exit()
+                Exit Sub
             End If
 
             ' Get RAM
@@ -279,7 +280,9 @@ Partial Public Class NewMainForm
                 '   Windows Server 2008 R2
                 '5-bit
                 '   Windows XP Professional SP3
-                If (OSversion.StartsWith("5") AndAlso SP_major = 3) OrElse OSversion.StartsWith("6") Then
+                '10-bit
+                '   Windows 10 and 11
+                If (OSversion.StartsWith("5") AndAlso SP_major = 3) OrElse OSversion.StartsWith("6") OrElse OSversion.StartsWith("10") Then
 
                     numcoresenabled = obj("NumberOfCores")
                     ' More logical processors than cores is taken as hyperthreading. 4 cores with
@@ -365,10 +368,10 @@ Partial Public Class NewMainForm
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Endereço MAC", New String() {obj("MACAddress")})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "DHCP habilitado", New String() {ipenbled.ToString})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Endereço IP", New String() {ipaddr})
-                    ' Only the first gateway and the first DNS server are shown. If either array
-                    ' is Nothing, indexing throws and the remaining adapters are skipped.
-                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Gateway padrão", New String() {gateway(0)})
-                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor DNS", New String() {DNS(0)})
+                    ' Only the first gateway and the first DNS server are shown. An adapter with
+                    ' none configured shows an empty value.
+                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Gateway padrão", New String() {If(gateway Is Nothing, String.Empty, gateway(0))})
+                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor DNS", New String() {If(DNS Is Nothing, String.Empty, DNS(0))})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor WINS", New String() {obj("WINSPrimaryServer")})
                     If ipenbled Then
                         ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor DHCP", New String() {obj("DHCPServer")})
@@ -389,6 +392,7 @@ Partial Public Class NewMainForm
             For Each obj In WW.LocalDrivesInfo
                 Dim FreeSpace As Int64 = obj("FreeSpace")
                 Dim BytesTotal As Int64 = obj("Size")
+                FileSystem_str = String.Empty
                 If Not obj("FileSystem") Is Nothing Then FileSystem_str = " (" & CStr(obj("FileSystem")) & ")"
                 FreeMB = FreeSpace / 1024 / 1024
                 ' Size is floored to whole megabytes: 500107862016 / 1048576 = 476940 MB. Free

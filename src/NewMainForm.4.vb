@@ -562,6 +562,7 @@ Partial Public Class NewMainForm
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click, ManageCustomActionsToolStripMenuItem.Click
         Dim frm As New ManageCustomActions
         frm.ShowDialog()
+        frm.Dispose()
         ' The custom actions menu is found by position, at index 11 of cms_Management. Inserting
         ' or removing an earlier item makes this cast target a different entry or fail. The
         ' rebuild runs after ShowDialog returns, so it picks up whatever the dialog saved.

@@ -29,6 +29,7 @@ Partial Public Class NewMainForm
     Private Sub ScheduledTask_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_CreateScheduledTask.Click, mnui_SchTasks.Click
         Dim frm As New ScheduledTasksForm
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btn_Requery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Requery.Click

@@ -288,7 +288,7 @@ Partial Public NotInheritable Class Non_Form_Routines
 
             End If
         Else
-            Process.Start("mstsc.exe", "/v: " & NewMainForm.ComputerBeingScanned)
+            Process.Start("mstsc.exe", "/v:" & NewMainForm.ComputerBeingScanned)
         End If 'Check = 1
 
     End Sub
@@ -532,7 +532,7 @@ Partial Public NotInheritable Class Non_Form_Routines
                 Dim w As New WebClient
                 If My.Settings.UseProxy Then
                     Dim proxy As New WebProxy(My.Settings.Proxy, My.Settings.ProxyPort)
-                    proxy.Credentials = New NetworkCredential(My.Settings.ProxyID, My.Settings.ProxyPassword)
+                    proxy.Credentials = New NetworkCredential(My.Settings.ProxyID, UnprotectPassword(My.Settings.ProxyPassword))
                     w.Proxy = proxy
                 End If
                 w.DownloadFile("http://www.updates.example", VPath)
@@ -543,6 +543,7 @@ Partial Public NotInheritable Class Non_Form_Routines
             If File.Exists(VPath) Then
                 Dim tr As New StreamReader(VPath)
                 Dim VersionNumber As String = tr.ReadToEnd()
+                tr.Close()
                 If Not VersionNumber.Equals(Application.ProductVersion) Then
                     If ConfirmAction("Você parece ter uma versão desatualizada do aplicativo. Quer Atualizar?") = _
                        Windows.Forms.DialogResult.Yes Then
@@ -554,6 +555,30 @@ Partial Public NotInheritable Class Non_Form_Routines
         End Using
 
     End Sub
+
+    ''' <summary>
+    ''' Encrypts a password for the user's settings file with the user's data protection key, so
+    ''' the file does not hold it as plain text. An empty password stays empty.
+    ''' </summary>
+    Public Shared Function ProtectPassword(ByVal password As String) As String
+        If String.IsNullOrEmpty(password) Then Return password
+        Return Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(password), Nothing, DataProtectionScope.CurrentUser))
+    End Function
+
+    ''' <summary>
+    ''' Reads back a password that ProtectPassword stored. A password that an earlier version saved
+    ''' as plain text is returned as it is.
+    ''' </summary>
+    Public Shared Function UnprotectPassword(ByVal stored As String) As String
+        If String.IsNullOrEmpty(stored) Then Return stored
+        Try
+            Return Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(stored), Nothing, DataProtectionScope.CurrentUser))
+        Catch ex As FormatException
+            Return stored
+        Catch ex As CryptographicException
+            Return stored
+        End Try
+    End Function
 
 #End Region
 
@@ -829,6 +854,7 @@ Partial Public NotInheritable Class Non_Form_Routines
 
             WriteLog(NewMainForm.ComputerBeingScanned & " foi encontrada no AD")
         End If
+        srSearchResult.Dispose()
 
         Return found
 
@@ -924,7 +950,7 @@ Partial Public NotInheritable Class Non_Form_Routines
             End While
             'The first letter is a higher value than 'a'
             If iCount > 0 Then
-                sLetter = CType(Strings.ChrW(96 + iCount), String) & sLetter
+                sLetter = CType(Strings.ChrW(96 + iCount), String) & CType(Strings.ChrW(97 + sIndex), String)
             End If
 
             'get the needed range
@@ -975,7 +1001,7 @@ Partial Public NotInheritable Class Non_Form_Routines
                 End While
                 'first letter is higher than a
                 If iCount > 0 Then
-                    sLetter = CType(Strings.ChrW(96 + iCount), String) & sLetter
+                    sLetter = CType(Strings.ChrW(96 + iCount), String) & CType(Strings.ChrW(97 + sIndex), String)
                 End If
 
                 'get the needed range
@@ -1090,6 +1116,7 @@ Partial Public NotInheritable Class Non_Form_Routines
         ' Both the key and the value must exist; otherwise this call or DeleteValue throws.
         Dim regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Prirator Control\\Favourites", True)
         regkey.DeleteValue(fav)
+        regkey.Close()
         ListViewHandler.GetFavourites()
     End Sub
 

@@ -33,17 +33,17 @@ Public Class OptionsForm
             tb_proxyserver.Text = s.Proxy
             tb_ProxyPort.Text = s.ProxyPort.ToString
             tb_ProxyID.Text = s.ProxyID
-            tb_ProxyPassword.Text = s.ProxyPassword
+            tb_ProxyPassword.Text = UnprotectPassword(s.ProxyPassword)
             ' Setting Checked raises CheckedChanged, which enables the proxy fields that start
             ' disabled.
             chk_UseProxy.Checked = True
         End If
         If s.WMIUsingAlternateCredentials Then
             tb_WMI_ID.Text = s.WMIUserID
-            tb_WMI_Password.Text = s.WMIPassword
+            tb_WMI_Password.Text = UnprotectPassword(s.WMIPassword)
             ' The confirm box gets the stored password too, so OK passes the match check when the
             ' user changes nothing.
-            tb_WMIPassConfirm.Text = s.WMIPassword
+            tb_WMIPassConfirm.Text = tb_WMI_Password.Text
             If s.WMILocalAccount Then
                 chk_localaccount.Checked = True
             Else
@@ -87,11 +87,13 @@ Public Class OptionsForm
             s.VNCVersion = cmb_VNCVersion.Text
             s.VNCEXELocation = txt_VncViewerLoc.Text
             ' The port box only takes digits and backspace from the keyboard; the text is
-            ' converted here without a range check.
-            s.VNCPort = CType(txt_VNCPort.Text, Integer)
+            ' converted here without a range check. An empty or pasted non-numeric port keeps the
+            ' saved one.
+            Dim port As Integer
+            If Integer.TryParse(txt_VNCPort.Text, port) Then s.VNCPort = port
             s.WMIQBLoc = txt_WMIQB.Text
             s.WMIUserID = tb_WMI_ID.Text
-            s.WMIPassword = tb_WMI_Password.Text
+            s.WMIPassword = ProtectPassword(tb_WMI_Password.Text)
             s.DHCPServer = txt_DHCPServer.Text
             s.MachineNamePrefix = txt_MachineNamePrefix.Text
             s.ScanEnv = chk_EnvScan.Checked
@@ -116,9 +118,9 @@ Public Class OptionsForm
             End If
             If chk_UseProxy.Checked Then
                 s.Proxy = tb_proxyserver.Text
-                s.ProxyPort = CType(tb_ProxyPort.Text, Integer)
+                If Integer.TryParse(tb_ProxyPort.Text, port) Then s.ProxyPort = port
                 s.ProxyID = tb_ProxyID.Text
-                s.ProxyPassword = tb_ProxyPassword.Text
+                s.ProxyPassword = ProtectPassword(tb_ProxyPassword.Text)
                 s.UseProxy = True
             Else
                 s.UseProxy = False
@@ -311,10 +313,9 @@ Public Class OptionsForm
     End Sub
 
     ''' <summary>
-    ''' KeyDown runs before the key changes Text, so this tests the text as it was before the
-    ''' keystroke.
+    ''' KeyUp runs after the key has changed Text, so this tests the text as the keystroke left it.
     ''' </summary>
-    Private Sub tb_WMI_ID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tb_WMI_ID.KeyDown
+    Private Sub tb_WMI_ID_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tb_WMI_ID.KeyUp
         If String.IsNullOrEmpty(tb_WMI_ID.Text) Then
             chk_localaccount.Enabled = False
         Else

@@ -139,7 +139,8 @@ Partial Public Class ScheduledTasksForm
                     task.Save()
                     scheduler.Dispose()
                 Catch ex As Exception
-
+                    ShowError(ex.Message)
+                    Return
                 End Try
                 GetScheduleTasks(task)
             End If
@@ -208,6 +209,7 @@ Partial Public Class ScheduledTasksForm
     ''' and Wednesday gives Monday Or Wednesday.
     ''' </summary>
     Private Function GetDaysOfTheWeek() As DaysOfTheWeek
+        DOW = Nothing
         With Me
             If .cb_Mon.Checked Then
                 DOW = DOW Or DaysOfTheWeek.Monday

@@ -25,9 +25,9 @@ Public Class ServicesHandler
             ' try to start the service.
             Try
                 ScmObj.Start()
-                ' With no timeout, WaitForStatus returns only when the service reaches Running or
-                ' an exception is raised, so the caller waits until then.
-                ScmObj.WaitForStatus(ServiceControllerStatus.Running)
+                ' WaitForStatus returns when the service reaches Running, or throws when it has
+                ' not after 30 seconds (a service that stops again at once never does).
+                ScmObj.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
                 WriteLog(servicename & " foi iniciado em " & target)
             Catch ThisException As Exception
                 ' Errors from Start or WaitForStatus are shown and not rethrown, so the label and
@@ -41,7 +41,7 @@ Public Class ServicesHandler
 
             Try
                 ScmObj.Stop()
-                ScmObj.WaitForStatus(ServiceControllerStatus.Stopped)
+                ScmObj.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
                 WriteLog(servicename & " foi parado em " & target)
             Catch ThisException As Exception
                 ShowError("Incapaz de parar " & servicename)
@@ -66,6 +66,8 @@ Public Class ServicesHandler
             objOgtParams("StartMode") = starttype
 
             Dim objOPutParams As ManagementBaseObject = objwmiservice.InvokeMethod("ChangeStartMode", objOgtParams, Nothing)
+            ' A non-zero ReturnValue is the service's refusal, such as 2 for access denied.
+            If CUInt(objOPutParams("ReturnValue")) <> 0 Then ShowError("Incapaz de alterar o modo inicial de " & servicename)
         Finally
             If Not (objwmiservice Is Nothing) Then
                 objwmiservice.Dispose()

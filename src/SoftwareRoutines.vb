@@ -116,9 +116,9 @@ Friend NotInheritable Class SoftwareRoutines
             Exit Sub
         End If
 
-        If cmdtolaunch.ToLower(CultureInfo.CurrentCulture).StartsWith("msiexec") Then
+        If cmdtolaunch.ToLower(CultureInfo.CurrentCulture).StartsWith("msiexec") AndAlso cmdtolaunch.Contains("{") Then
             ' Keeps everything from the first "{", e.g. "MsiExec.exe /I{1234}" becomes "msiexec /x
-            ' {1234}". The string must contain "{".
+            ' {1234}". A command without "{" is run as it is.
             cmdtolaunch = "msiexec /x " & cmdtolaunch.Substring(cmdtolaunch.IndexOf("{"))
         End If
 

@@ -25,6 +25,7 @@ Public NotInheritable Class UsersAndGroupsInfo
             For Each de2 In de.Children
                 lvg = ListViewHandler.CreateGroup(de2.Name, NewMainForm.lv_UsersGroups)
                 GetUsersFromGroup(de2.Name, lvg)
+                de2.Dispose()
             Next
         Finally
             If de IsNot Nothing Then
@@ -61,6 +62,7 @@ Public NotInheritable Class UsersAndGroupsInfo
                         ' Unknown schema classes fall back to the user icon.
                         icon = "ico_user"
                 End Select
+                de2.Dispose()
 
                 AddListViewItem(NewMainForm.lv_UsersGroups, icon, lvg, user)
             Next

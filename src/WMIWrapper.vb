@@ -190,7 +190,7 @@ Public NotInheritable Class WMIWrapper
                 Else
                     .Username = My.Settings.WMIUserID
                 End If
-                .Password = My.Settings.WMIPassword
+                .Password = UnprotectPassword(My.Settings.WMIPassword)
                 WriteLog("Using alternate credentials for WMI")
             Else
                 ' Impersonate with no user name or password runs the query under the caller's
@@ -494,10 +494,10 @@ Public NotInheritable Class WMIWrapper
                     .Item("Description") = MObj.Item("Description")
                     .Item("Group") = MObj.Item("Group")
                     ' InstallDate is a DMTF string (yyyymmddHHMMSS.mmmmmmsUUU) converted to
-                    ' local time and then formatted with the current culture. An empty or
-                    ' malformed string makes the conversion throw, which ends the whole
-                    ' handler.
-                    .Item("InstallDate") = CStr(System.Management.ManagementDateTimeConverter.ToDateTime(CStr(MObj.Item("InstallDate"))))
+                    ' local time and then formatted with the current culture. An empty one
+                    ' leaves the cell empty; a malformed string makes the conversion throw,
+                    ' which ends the whole handler.
+                    If Not String.IsNullOrEmpty(CStr(MObj.Item("InstallDate"))) Then .Item("InstallDate") = CStr(System.Management.ManagementDateTimeConverter.ToDateTime(CStr(MObj.Item("InstallDate"))))
                 End With
                 dt.Rows.Add(dr)
             Next

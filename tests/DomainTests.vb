@@ -91,8 +91,11 @@ Public Class DomainTests
                  form.ComputerBeingScanned = "ESTACAO02"
                  form.ComputerBeingScannedLDAPPath = Estacao02DN
                  form.TryMachineScan()
+                 form.TryMachineScan()
                  Assert.Equal("Os dados foram restaurados do arquivo de histórico", form.lbl_PreviousDataFound.Text)
                  Assert.Equal({"Computador: Nome Computador | ESTACAO02", "Sistema Operacional: Nome do SO | Microsoft Windows 7 Professional"}, Rows(form.lv_Summary))
+                 ' Shown twice, each section still has one group.
+                 Assert.Equal(1, form.lv_Summary.Groups.Cast(Of ListViewGroup)().Count(Function(g) g.Header = "Computador"))
                  Assert.Equal("Prirator Control - ESTACAO02", form.Text)
              End Sub)
     End Sub

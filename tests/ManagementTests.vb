@@ -177,9 +177,11 @@ Public Class ManagementTests
                                               vncTabPlaced = d.tbctrl_Options.TabPages.Contains(d.tp_opt_VNC)
                                               d.txt_VncViewerLoc.Text = Path.Combine(Network, "bin", "vncviewer.exe")
                                               d.txt_VNCPort.Text = "5999"
+                                              d.tb_WMI_ID.Text = "admin"
+                                              d.tb_WMI_Password.Text = "segredo"
                                               d.tb_WMIPassConfirm.Text = "x"
                                               d.btn_OptionsOK.PerformClick()
-                                              d.tb_WMIPassConfirm.Clear()
+                                              d.tb_WMIPassConfirm.Text = "segredo"
                                               d.btn_OptionsOK.PerformClick()
                                           End Sub)
                  f.OptionsToolStripMenuItem.PerformClick()
@@ -187,8 +189,24 @@ Public Class ManagementTests
                  s.Reload()
                  Assert.Equal(5999, s.VNCPort)
                  Assert.True(vncTabPlaced)
+                 ' The password is not kept as plain text, and WMI gets it back.
+                 Assert.NotEqual("segredo", s.WMIPassword)
+                 Dim wmi As New WMIWrapper("ESTACAO01")
+                 wmi.SetupWMIConnectionOptions()
+                 Assert.Equal("segredo", wmi.WMIConnectionOptions.Password)
                  f.mnui_VNC.PerformClick()
                  Assert.True(WaitFor(Function() HostCalls().Contains("vncviewer.exe ESTACAO01::5999")), HostCalls())
+                 ' Empty port boxes keep the saved ports, and the other settings are saved.
+                 WhenOpen(Of OptionsForm)(Sub(d)
+                                              d.txt_VNCPort.Clear()
+                                              d.chk_UseProxy.Checked = True
+                                              d.tb_ProxyPort.Clear()
+                                              d.btn_OptionsOK.PerformClick()
+                                          End Sub)
+                 f.OptionsToolStripMenuItem.PerformClick()
+                 s.Reload()
+                 Assert.Equal(5999, s.VNCPort)
+                 Assert.True(s.UseProxy)
                  ' Leave no saved settings behind for later runs, and the values this run had.
                  s.Reset()
                  For Each p In before
@@ -210,17 +228,29 @@ Public Class ManagementTests
                                                     d.radio_Remote.Checked = True
                                                     d.btn_OK.PerformClick()
                                                 End Sub)
+                 Dim placeholderEditable As Boolean = True
                  WhenOpen(Of ManageCustomActions)(Sub(d)
+                                                      d.lv_CAItems.Items(0).Selected = True
+                                                      placeholderEditable = d.btn_ChangeCA.Enabled
                                                       d.btn_NewAction.PerformClick()
                                                       d.btn_OK.PerformClick()
                                                   End Sub)
                  f.ManageCustomActionsToolStripMenuItem.PerformClick()
+                 Assert.False(placeholderEditable)
                  Dim menu As ToolStripMenuItem = CType(f.cms_Management.Items(11), ToolStripMenuItem)
                  Assert.Same(f.CustomActionsToolStripMenuItem, menu)
                  Assert.Equal({"ipconfig"}, menu.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
                  menu.DropDownItems(0).PerformClick()
                  Assert.True(WaitFor(Function() HostCalls().Contains("rctrlx.exe ESTACAO01 /i /d /s /app ipconfig.exe /all")), HostCalls())
-                 File.Delete(f.CustomActionXMLFile)
+                 ' Deleting every action and pressing OK leaves none.
+                 WhenOpen(Of ManageCustomActions)(Sub(d)
+                                                      d.lv_CAItems.Items(0).Selected = True
+                                                      d.btn_DeleteCA.PerformClick()
+                                                      d.btn_OK.PerformClick()
+                                                  End Sub)
+                 f.ManageCustomActionsToolStripMenuItem.PerformClick()
+                 Assert.Empty(menu.DropDownItems)
+                 Assert.False(File.Exists(f.CustomActionXMLFile))
              End Sub)
     End Sub
 

@@ -43,6 +43,15 @@ Public Class ReportTests
                  Dim shown As String() = File.ReadAllLines(Path.Combine(Network, "excel.txt"))
                  Assert.Equal(expected, shown.Where(Function(l) l.StartsWith("lv_") OrElse l = "Sheet1").ToArray())
                  Assert.Contains("Nome Computador" & vbTab & "ESTACAO01", shown)
+                 ' Past column z the letters go on with aa, ab.
+                 Dim wide As New ListView With {.Name = "lv_Wide"}
+                 For c As Integer = 1 To 28
+                     wide.Columns.Add("c" & c)
+                 Next
+                 wide.Items.Add(New ListViewItem(Enumerable.Range(1, 28).Select(Function(c) "v" & c).ToArray()))
+                 Non_Form_Routines.ExportListViewToExcel(wide, book, Microsoft.Office.Interop.Excel.Application.Last)
+                 Assert.Equal("c27", book.Worksheets("lv_Wide").Range("aa1").Value)
+                 Assert.Equal("v28", book.Worksheets("lv_Wide").Range("ab2").Value)
              End Sub)
     End Sub
 

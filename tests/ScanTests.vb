@@ -294,6 +294,31 @@ Public Class ScanTests
     End Sub
 
     ''' <summary>
+    ''' A Windows 10 computer shows its cores, and an adapter with no gateway or DNS server listed
+    ''' first leaves the next adapter listed.
+    ''' </summary>
+    <Fact>
+    Public Sub Windows10CoresAndAnAdapterWithoutGatewayAreListed()
+        Dim wmi As String = Path.Combine(Network, "computers", "ESTACAO01", "wmi.xml")
+        Dim saved As Byte() = File.ReadAllBytes(wmi)
+        OnUi(Sub()
+                 Try
+                     Instances("Win32_OperatingSystem")(0)("Version") = "10.0.19045"
+                     Instances("Win32_NetworkAdapterConfiguration").Insert(0, New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
+                         {"Index", 9UI}, {"Caption", "[00000009] Rede Interna"}, {"MACAddress", "F8:B1:56:A2:3C:11"}, {"IPEnabled", True}, {"DHCPEnabled", False}, {"IPAddress", {"10.0.0.5"}}})
+                     StandIn.Computer.Open("ESTACAO01").Save()
+                     Scan()
+                     Dim listed = Rows(Form.lv_Summary)
+                     Assert.Contains("Processador|# de núcleos|4", listed)
+                     Assert.Contains("Rede|Endereço IP|10.0.0.5", listed)
+                     Assert.Contains("Rede|Endereço IP|192.168.10.51", listed)
+                 Finally
+                     File.WriteAllBytes(wmi, saved)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Tabs 6 to 10 are environment, users and groups, codecs, startup items and GPOs, with the asset
     ''' tab after them; the startup items load when their tab opens, and an entry is deleted.
     ''' </summary>

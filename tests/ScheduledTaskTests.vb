@@ -79,7 +79,15 @@ Public Class ScheduledTaskTests
 
     <Fact>
     Public Sub WeeklyTaskRunsOnTheCheckedWeekday()
-        Dim task = Create("Inventário semanal", "Semanal", New TimeSpan(8, 30, 0), Sub(f) f.Cb_Wed.Checked = True)
+        ' A first task on Monday and Wednesday, then Monday is unticked for a second one.
+        Dim task = Create("Inventário semanal", "Semanal", New TimeSpan(8, 30, 0), Sub(f)
+                                                                                       f.cb_Mon.Checked = True
+                                                                                       f.Cb_Wed.Checked = True
+                                                                                       f.txt_Description.Text = "Inventário de segunda"
+                                                                                       f.btn_CreateTask.PerformClick()
+                                                                                       f.cb_Mon.Checked = False
+                                                                                       f.txt_Description.Text = "Inventário semanal"
+                                                                                   End Sub)
         Assert.Equal(New Date(2031, 3, 5, 8, 30, 0), task.NextRunTime)
     End Sub
 
@@ -116,7 +124,7 @@ Public Class ScheduledTaskTests
     End Sub
 
     <Fact>
-    Public Sub CreateIsRefusedForATakenNameAndForAWeekWithoutDays()
+    Public Sub CreateIsRefusedForATakenNameAWeekWithoutDaysAndAFailedSave()
         Dim first = Create("Tarefa repetida", "Uma Vez", New TimeSpan(9, 0, 0))
         Messages.Clear()
         Create("Tarefa repetida", "Diário", New TimeSpan(10, 0, 0))
@@ -125,6 +133,12 @@ Public Class ScheduledTaskTests
         Messages.Clear()
         Assert.Null(Create("Semana sem dia", "Semanal", New TimeSpan(9, 0, 0)))
         Assert.Equal({"Você precisa selecionar ao menos um dia da semana."}, Messages)
+        ' A folder in the way of the task's file makes the save fail: it is said, and nothing listed.
+        Directory.CreateDirectory(Path.Combine(Network, "computers", "ESTACAO01", "tasks", "Sem gravação.xml"))
+        Messages.Clear()
+        Create("Sem gravação", "Uma Vez", New TimeSpan(9, 0, 0))
+        Assert.Single(Messages)
+        Assert.Empty(Listed)
     End Sub
 
     <Fact>

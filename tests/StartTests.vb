@@ -29,6 +29,28 @@ Public Class StartTests
         Assert.Contains("ESTACAO01", File.ReadAllText(history))
     End Sub
 
+    ''' <summary>A computer without the program on its admin share is refused, and not scanned.</summary>
+    <Fact>
+    Public Sub AComputerWithoutTheProgramIsRefusedAndNotScanned()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(Program()), "XML")).FullName
+        For Each history In Directory.GetFiles(folder, "comp_*.xml")
+            File.Delete(history)
+        Next
+        Dim exe As String = Nothing
+        OnUi(Sub() exe = Path.Combine(Network, "computers", "ESTACAO01", "c$", "Program Files", "Prirator Control", "Prirator Control.exe"))
+        File.Move(exe, exe & ".off")
+        Try
+            Using run As Process = Start("/ip 127.0.0.2 /silent")
+                Dim notice As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""^Aviso$"" windowfocus --sync key Return") With {.UseShellExecute = False})
+                Assert.True(notice.WaitForExit(60000))
+                Assert.True(run.WaitForExit(60000))
+            End Using
+            Assert.Empty(Directory.GetFiles(folder, "comp_*.xml"))
+        Finally
+            File.Move(exe & ".off", exe)
+        End Try
+    End Sub
+
     ''' <summary>An expired trial ends the main form and leaves the licence form open.</summary>
     <Fact>
     Public Sub ExpiredTrialShowsTheLicenceFormAndLives()

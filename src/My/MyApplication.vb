@@ -65,7 +65,7 @@ Namespace My
 
             ' Help or invalid input shows the syntax and exits with code 0 before the main form is
             ' created.
-            If (options And CommandLine.None) <> 0 OrElse (options And CommandLine.Help) <> 0 OrElse (options And CommandLine.Invalid) <> 0 Then
+            If options = CommandLine.None OrElse (options And CommandLine.Help) <> 0 OrElse (options And CommandLine.Invalid) <> 0 Then
                 ' Any exception from hiding the splash is ignored so the syntax box still appears.
                 Try
                     My.Application.HideSplashScreen()
