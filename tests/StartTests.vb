@@ -27,6 +27,9 @@ Public Class StartTests
             Assert.Equal(0, run.ExitCode)
         End Using
         Assert.Contains("ESTACAO01", File.ReadAllText(history))
+        ' The log folder, saved on exit, is in the user's settings file for the next start.
+        Dim settings As String = Directory.GetFiles(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Prirator Control"), "user.config", SearchOption.AllDirectories).Single()
+        Assert.Contains("Prirator Control\log</value>", File.ReadAllText(settings))
     End Sub
 
     ''' <summary>A computer without the program on its admin share is refused, and not scanned.</summary>
