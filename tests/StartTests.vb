@@ -44,7 +44,7 @@ Public Class StartTests
         File.Move(exe, exe & ".off")
         Try
             Using run As Process = Start("/ip 127.0.0.2 /silent")
-                Dim notice As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""^Aviso$"" windowfocus --sync key Return") With {.UseShellExecute = False})
+                Dim notice As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""^Aviso$"" key --window %1 Return") With {.UseShellExecute = False})
                 Assert.True(notice.WaitForExit(60000))
                 Assert.True(run.WaitForExit(60000))
             End Using
