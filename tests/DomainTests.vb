@@ -25,6 +25,12 @@ Public Class DomainTests
         Raise(form.cmb_Domainlist, "OnSelectionChangeCommitted", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Chooses the domain and clicks its Financeiro OU.</summary>
+    Private Shared Sub OpenFinanceiro(ByVal form As NewMainForm)
+        ChooseDomain(form)
+        Click(form, form.tv_OUList.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Financeiro"))
+    End Sub
+
     Private Shared Sub Click(ByVal form As NewMainForm, ByVal node As TreeNode)
         Raise(form.tv_OUList, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
     End Sub
@@ -131,8 +137,7 @@ Public Class DomainTests
     Public Sub SearchingFromTheOUMenuFindsOnlyComputersUnderThatOU()
         OnUi(Sub()
                  Dim form As NewMainForm = MainForm()
-                 ChooseDomain(form)
-                 Click(form, form.tv_OUList.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Financeiro"))
+                 OpenFinanceiro(form)
                  PutHistoryOfEstacao02(form)
                  form.ComputerBeingScanned = "ESTACAO01"
                  AnswerInputBox("ESTACAO02")
@@ -164,8 +169,7 @@ Public Class DomainTests
     Public Sub AComputerFoundBySearchIsAddedToTheFavouritesWithItsPath()
         OnUi(Sub()
                  Dim form As NewMainForm = MainForm()
-                 ChooseDomain(form)
-                 Click(form, form.tv_OUList.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Financeiro"))
+                 OpenFinanceiro(form)
                  AnswerInputBox("estacao01")
                  form.SearchEntireDomainToolStripMenuItem.PerformClick()
                  form.AddToFavouritesToolStripMenuItem1.PerformClick()
