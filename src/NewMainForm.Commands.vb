@@ -68,7 +68,7 @@ Partial Public Class NewMainForm
         AddToFavourites()
     End Sub
 
-    Private Sub tmsi_Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tmsi_Delete.Click
+    Private Sub tmsi_Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmi_Delete.Click
         DeleteFavourite(lv_Favourites.SelectedItems(0).Text)
     End Sub
 

@@ -70,7 +70,7 @@ Partial Class NewMainForm
         Me.AddToFavouritesToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.cms_Favourites = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.tmsi_Delete = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmi_Delete = New System.Windows.Forms.ToolStripMenuItem
         Me.Services_ContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.Start_Service = New System.Windows.Forms.ToolStripMenuItem
         Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -91,7 +91,7 @@ Partial Class NewMainForm
         Me.SearchEntireDomainToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ds_AllData = New System.Data.DataSet
-        Me.tb_Disks = New System.Windows.Forms.TabPage
+        Me.tp_Disks = New System.Windows.Forms.TabPage
         Me.lv_Disks = New System.Windows.Forms.ListView
         Me.tp_Codecs = New System.Windows.Forms.TabPage
         Me.lv_Codecs = New System.Windows.Forms.ListView
@@ -110,7 +110,7 @@ Partial Class NewMainForm
         Me.tp_Summary = New System.Windows.Forms.TabPage
         Me.lv_Summary = New System.Windows.Forms.ListView
         Me.tabc_MachineInfo = New System.Windows.Forms.TabControl
-        Me.tb_Patrimony = New System.Windows.Forms.TabPage
+        Me.tp_Patrimony = New System.Windows.Forms.TabPage
         Me.uuid_field = New System.Windows.Forms.TextBox
         Me.g_uuid = New System.Windows.Forms.TextBox
         Me.Button2 = New System.Windows.Forms.Button
@@ -170,7 +170,7 @@ Partial Class NewMainForm
         Me.Software_ContextMenuStrip.SuspendLayout()
         Me.ADPanel_ContextMenuStrip.SuspendLayout()
         CType(Me.ds_AllData, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.tb_Disks.SuspendLayout()
+        Me.tp_Disks.SuspendLayout()
         Me.tp_Codecs.SuspendLayout()
         Me.tp_UsersGroups.SuspendLayout()
         Me.tp_Software.SuspendLayout()
@@ -180,7 +180,7 @@ Partial Class NewMainForm
         Me.tp_Services.SuspendLayout()
         Me.tp_Summary.SuspendLayout()
         Me.tabc_MachineInfo.SuspendLayout()
-        Me.tb_Patrimony.SuspendLayout()
+        Me.tp_Patrimony.SuspendLayout()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tp_Startup.SuspendLayout()
         Me.cms_Startup.SuspendLayout()
@@ -674,16 +674,16 @@ Partial Class NewMainForm
         '
         'cms_Favourites
         '
-        Me.cms_Favourites.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tmsi_Delete})
+        Me.cms_Favourites.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmi_Delete})
         Me.cms_Favourites.Name = "cms_Favourites"
         Me.cms_Favourites.Size = New System.Drawing.Size(180, 26)
         '
-        'tmsi_Delete
+        'tsmi_Delete
         '
-        Me.tmsi_Delete.Image = My.Resources.Resources.favorite_remove_48x48
-        Me.tmsi_Delete.Name = "tmsi_Delete"
-        Me.tmsi_Delete.Size = New System.Drawing.Size(179, 22)
-        Me.tmsi_Delete.Text = "Apagar de Favoritos"
+        Me.tsmi_Delete.Image = My.Resources.Resources.favorite_remove_48x48
+        Me.tsmi_Delete.Name = "tsmi_Delete"
+        Me.tsmi_Delete.Size = New System.Drawing.Size(179, 22)
+        Me.tsmi_Delete.Text = "Apagar de Favoritos"
         '
         'Services_ContextMenu
         '
@@ -809,16 +809,16 @@ Partial Class NewMainForm
         '
         Me.ds_AllData.DataSetName = "AllData"
         '
-        'tb_Disks
+        'tp_Disks
         '
-        Me.tb_Disks.Controls.Add(Me.lv_Disks)
-        Me.tb_Disks.Location = New System.Drawing.Point(4, 22)
-        Me.tb_Disks.Name = "tb_Disks"
-        Me.tb_Disks.Padding = New System.Windows.Forms.Padding(3)
-        Me.tb_Disks.Size = New System.Drawing.Size(776, 514)
-        Me.tb_Disks.TabIndex = 5
-        Me.tb_Disks.Text = "Discos"
-        Me.tb_Disks.UseVisualStyleBackColor = True
+        Me.tp_Disks.Controls.Add(Me.lv_Disks)
+        Me.tp_Disks.Location = New System.Drawing.Point(4, 22)
+        Me.tp_Disks.Name = "tp_Disks"
+        Me.tp_Disks.Padding = New System.Windows.Forms.Padding(3)
+        Me.tp_Disks.Size = New System.Drawing.Size(776, 514)
+        Me.tp_Disks.TabIndex = 5
+        Me.tp_Disks.Text = "Discos"
+        Me.tp_Disks.UseVisualStyleBackColor = True
         '
         'lv_Disks
         '
@@ -1050,13 +1050,13 @@ Partial Class NewMainForm
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Processes)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Updates)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Software)
-        Me.tabc_MachineInfo.Controls.Add(Me.tb_Disks)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_Disks)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Env)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_UsersGroups)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Codecs)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_Startup)
         Me.tabc_MachineInfo.Controls.Add(Me.tp_GPO)
-        Me.tabc_MachineInfo.Controls.Add(Me.tb_Patrimony)
+        Me.tabc_MachineInfo.Controls.Add(Me.tp_Patrimony)
         Me.tabc_MachineInfo.Enabled = False
         Me.tabc_MachineInfo.Location = New System.Drawing.Point(410, 0)
         Me.tabc_MachineInfo.Name = "tabc_MachineInfo"
@@ -1064,29 +1064,29 @@ Partial Class NewMainForm
         Me.tabc_MachineInfo.Size = New System.Drawing.Size(784, 540)
         Me.tabc_MachineInfo.TabIndex = 0
         '
-        'tb_Patrimony
+        'tp_Patrimony
         '
-        Me.tb_Patrimony.AutoScroll = True
-        Me.tb_Patrimony.Controls.Add(Me.uuid_field)
-        Me.tb_Patrimony.Controls.Add(Me.g_uuid)
-        Me.tb_Patrimony.Controls.Add(Me.Button2)
-        Me.tb_Patrimony.Controls.Add(Me.generate_uuid)
-        Me.tb_Patrimony.Controls.Add(Me.Label6)
-        Me.tb_Patrimony.Controls.Add(Me.apply_uuid)
-        Me.tb_Patrimony.Controls.Add(Me.Label5)
-        Me.tb_Patrimony.Controls.Add(Me.PictureBox3)
-        Me.tb_Patrimony.Controls.Add(Me.apply_serialnumber)
-        Me.tb_Patrimony.Controls.Add(Me.serialnumber_field)
-        Me.tb_Patrimony.Controls.Add(Me.Label4)
-        Me.tb_Patrimony.Controls.Add(Me.Label3)
-        Me.tb_Patrimony.Controls.Add(Me.assettag_field)
-        Me.tb_Patrimony.Controls.Add(Me.apply_assettag)
-        Me.tb_Patrimony.Location = New System.Drawing.Point(4, 22)
-        Me.tb_Patrimony.Name = "tb_Patrimony"
-        Me.tb_Patrimony.Size = New System.Drawing.Size(776, 514)
-        Me.tb_Patrimony.TabIndex = 6
-        Me.tb_Patrimony.Text = "Patrimônios"
-        Me.tb_Patrimony.UseVisualStyleBackColor = True
+        Me.tp_Patrimony.AutoScroll = True
+        Me.tp_Patrimony.Controls.Add(Me.uuid_field)
+        Me.tp_Patrimony.Controls.Add(Me.g_uuid)
+        Me.tp_Patrimony.Controls.Add(Me.Button2)
+        Me.tp_Patrimony.Controls.Add(Me.generate_uuid)
+        Me.tp_Patrimony.Controls.Add(Me.Label6)
+        Me.tp_Patrimony.Controls.Add(Me.apply_uuid)
+        Me.tp_Patrimony.Controls.Add(Me.Label5)
+        Me.tp_Patrimony.Controls.Add(Me.PictureBox3)
+        Me.tp_Patrimony.Controls.Add(Me.apply_serialnumber)
+        Me.tp_Patrimony.Controls.Add(Me.serialnumber_field)
+        Me.tp_Patrimony.Controls.Add(Me.Label4)
+        Me.tp_Patrimony.Controls.Add(Me.Label3)
+        Me.tp_Patrimony.Controls.Add(Me.assettag_field)
+        Me.tp_Patrimony.Controls.Add(Me.apply_assettag)
+        Me.tp_Patrimony.Location = New System.Drawing.Point(4, 22)
+        Me.tp_Patrimony.Name = "tp_Patrimony"
+        Me.tp_Patrimony.Size = New System.Drawing.Size(776, 514)
+        Me.tp_Patrimony.TabIndex = 6
+        Me.tp_Patrimony.Text = "Patrimônios"
+        Me.tp_Patrimony.UseVisualStyleBackColor = True
         '
         'uuid_field
         '
@@ -1586,7 +1586,7 @@ Partial Class NewMainForm
         Me.Software_ContextMenuStrip.ResumeLayout(False)
         Me.ADPanel_ContextMenuStrip.ResumeLayout(False)
         CType(Me.ds_AllData, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.tb_Disks.ResumeLayout(False)
+        Me.tp_Disks.ResumeLayout(False)
         Me.tp_Codecs.ResumeLayout(False)
         Me.tp_UsersGroups.ResumeLayout(False)
         Me.tp_Software.ResumeLayout(False)
@@ -1596,8 +1596,8 @@ Partial Class NewMainForm
         Me.tp_Services.ResumeLayout(False)
         Me.tp_Summary.ResumeLayout(False)
         Me.tabc_MachineInfo.ResumeLayout(False)
-        Me.tb_Patrimony.ResumeLayout(False)
-        Me.tb_Patrimony.PerformLayout()
+        Me.tp_Patrimony.ResumeLayout(False)
+        Me.tp_Patrimony.PerformLayout()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tp_Startup.ResumeLayout(False)
         Me.cms_Startup.ResumeLayout(False)

@@ -134,7 +134,7 @@ Partial Public Class NewMainForm
         End If
     End Sub
 
-    Private Sub NewMainform_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
+    Private Sub NewMainform_HandleCreated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
         With My.Settings
             ' The default paths are built from the startup folder and are applied only while
             ' AppConfigured is False. They are set before Load, whose /name and /ip scans need them.

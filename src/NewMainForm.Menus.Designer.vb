@@ -51,6 +51,6 @@ Partial Class NewMainForm
     Friend WithEvents ExcelReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddToFavouritesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cms_Favourites As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents tmsi_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmi_Delete As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lbl_PreviousDataFound As System.Windows.Forms.Label
 End Class

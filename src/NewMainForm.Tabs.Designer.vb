@@ -1,7 +1,7 @@
 Partial Class NewMainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents tb_Disks As System.Windows.Forms.TabPage
+    Friend WithEvents tp_Disks As System.Windows.Forms.TabPage
     Friend WithEvents lv_Disks As System.Windows.Forms.ListView
     Friend WithEvents tp_Codecs As System.Windows.Forms.TabPage
     Friend WithEvents lv_Codecs As System.Windows.Forms.ListView

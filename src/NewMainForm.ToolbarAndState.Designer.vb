@@ -150,7 +150,7 @@ Partial Class NewMainForm
         End Set
     End Property
 
-    Friend WithEvents tb_Patrimony As System.Windows.Forms.TabPage
+    Friend WithEvents tp_Patrimony As System.Windows.Forms.TabPage
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents assettag_field As System.Windows.Forms.TextBox
     Friend WithEvents apply_assettag As System.Windows.Forms.Button

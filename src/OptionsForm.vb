@@ -4,7 +4,7 @@ Public Class OptionsForm
     ''' Fills the controls from the saved settings. Proxy and credential fields are filled only when
     ''' their flags are set, so otherwise they keep their designer defaults.
     ''' </summary>
-    Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OptionsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.XManager
         Dim s As My.MySettings = My.MySettings.Default
         txt_XMLFolder.Text = s.XMLFileFolder
@@ -53,7 +53,7 @@ Public Class OptionsForm
         s = Nothing
     End Sub
 
-    Private Sub btn_Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_XMLFileBrowse.Click
+    Private Sub btn_XMLFileBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_XMLFileBrowse.Click
         Dim result As DialogResult = FB_FolderBrowser.ShowDialog()
         If result = DialogResult.OK Then
             txt_XMLFolder.Text = FB_FolderBrowser.SelectedPath

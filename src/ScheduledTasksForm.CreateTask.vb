@@ -4,7 +4,7 @@ Partial Public Class ScheduledTasksForm
     Inherits System.Windows.Forms.Form
 
 #Region "Form Load"
-    Private Sub Frm_SchTask_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ScheduledTasksForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With Me
             .Text = "Criar Tarefa Agendada em " & NewMainForm.ComputerBeingScanned

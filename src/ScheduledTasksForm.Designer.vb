@@ -98,7 +98,7 @@ Partial Class ScheduledTasksForm
         Me.rb_RunOnce = New System.Windows.Forms.RadioButton()
         Me.rb_Monthly = New System.Windows.Forms.RadioButton()
         Me.rb_Weekly = New System.Windows.Forms.RadioButton()
-        Me.btn_Daily = New System.Windows.Forms.RadioButton()
+        Me.rb_Daily = New System.Windows.Forms.RadioButton()
         Me.tc_TaskSettings = New System.Windows.Forms.TabControl()
         Me.tp_TaskDetails = New System.Windows.Forms.TabPage()
         Me.tp_Accountsetting = New System.Windows.Forms.TabPage()
@@ -331,7 +331,7 @@ Partial Class ScheduledTasksForm
         Me.gb_TaskType.Controls.Add(Me.rb_RunOnce)
         Me.gb_TaskType.Controls.Add(Me.rb_Monthly)
         Me.gb_TaskType.Controls.Add(Me.rb_Weekly)
-        Me.gb_TaskType.Controls.Add(Me.btn_Daily)
+        Me.gb_TaskType.Controls.Add(Me.rb_Daily)
         Me.gb_TaskType.Location = New System.Drawing.Point(12, 13)
         Me.gb_TaskType.Name = "gb_TaskType"
         Me.gb_TaskType.Size = New System.Drawing.Size(837, 383)
@@ -1191,15 +1191,15 @@ Partial Class ScheduledTasksForm
         Me.rb_Weekly.Text = "Semanal"
         Me.rb_Weekly.UseVisualStyleBackColor = True
         '
-        'btn_Daily
+        'rb_Daily
         '
-        Me.btn_Daily.AutoSize = True
-        Me.btn_Daily.Location = New System.Drawing.Point(10, 49)
-        Me.btn_Daily.Name = "btn_Daily"
-        Me.btn_Daily.Size = New System.Drawing.Size(52, 17)
-        Me.btn_Daily.TabIndex = 1
-        Me.btn_Daily.Text = "Diário"
-        Me.btn_Daily.UseVisualStyleBackColor = True
+        Me.rb_Daily.AutoSize = True
+        Me.rb_Daily.Location = New System.Drawing.Point(10, 49)
+        Me.rb_Daily.Name = "rb_Daily"
+        Me.rb_Daily.Size = New System.Drawing.Size(52, 17)
+        Me.rb_Daily.TabIndex = 1
+        Me.rb_Daily.Text = "Diário"
+        Me.rb_Daily.UseVisualStyleBackColor = True
         '
         'tc_TaskSettings
         '

@@ -236,7 +236,7 @@ Partial Public Class ScheduledTasksForm
         End If
     End Sub
 
-    Private Sub btn_Daily_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Daily.CheckedChanged
+    Private Sub btn_Daily_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_Daily.CheckedChanged
         Dim rb As RadioButton = CType(sender, RadioButton)
 
         If rb.Checked Then

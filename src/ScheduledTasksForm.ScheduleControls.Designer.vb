@@ -17,7 +17,7 @@ Partial Class ScheduledTasksForm
     Friend WithEvents dtp_SchTaskStart As System.Windows.Forms.DateTimePicker
     Friend WithEvents chk_EndDate As System.Windows.Forms.CheckBox
     Friend WithEvents dtp_SchTaskEnd As System.Windows.Forms.DateTimePicker
-    Friend WithEvents btn_Daily As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_Daily As System.Windows.Forms.RadioButton
     Friend WithEvents rb_Monthly As System.Windows.Forms.RadioButton
     Friend WithEvents rb_Weekly As System.Windows.Forms.RadioButton
     Friend WithEvents Label5 As System.Windows.Forms.Label

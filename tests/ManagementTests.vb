@@ -50,7 +50,7 @@ Public Class ManagementTests
     Public Sub AssetTabGeneratesUuidAndWritesTheValuesToTheComputer()
         OnUi(Sub()
                  Dim f As NewMainForm = Scan()
-                 f.tabc_MachineInfo.SelectedTab = f.tb_Patrimony
+                 f.tabc_MachineInfo.SelectedTab = f.tp_Patrimony
                  Dim old As String = f.g_uuid.Text
                  f.generate_uuid.PerformClick()
                  Assert.Matches("^[0-9A-F]{8}(-[0-9A-F]{4}){3}-[0-9A-F]{12}$", f.g_uuid.Text)
@@ -68,7 +68,7 @@ Public Class ManagementTests
                  f.TryMachineScan()
                  Assert.Equal({"ASSET TAG=PAT-900001", "Numero de Série=SN-900001", "UUID=" & uuid}, Patrimony(f))
                  ' Put the sample values back for the other tests.
-                 f.tabc_MachineInfo.SelectedTab = f.tb_Patrimony
+                 f.tabc_MachineInfo.SelectedTab = f.tp_Patrimony
                  f.assettag_field.Text = "PAT-004512"
                  f.serialnumber_field.Text = "7XK2Q1S"
                  f.uuid_field.Text = "4C4C4544-0058-4B10-8032-B7C04F315331"
@@ -161,7 +161,7 @@ Public Class ManagementTests
                  f.tabc_MainTabControl.SelectedTab = f.tp_favourites
                  Assert.Contains("ESTACAO01", names(f.lv_Favourites))
                  f.lv_Favourites.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "ESTACAO01").Selected = True
-                 f.tmsi_Delete.PerformClick()
+                 f.tsmi_Delete.PerformClick()
                  Assert.DoesNotContain("ESTACAO01", names(f.lv_Favourites))
              End Sub)
     End Sub

@@ -328,7 +328,7 @@ Public Class ScanTests
         OnUi(Sub()
                  Try
                      Scan()
-                     Assert.Equal({Form.tp_Env, Form.tp_UsersGroups, Form.tp_Codecs, Form.tp_Startup, Form.tp_GPO, Form.tb_Patrimony}, Form.tabc_MachineInfo.TabPages.Cast(Of TabPage)().Skip(6))
+                     Assert.Equal({Form.tp_Env, Form.tp_UsersGroups, Form.tp_Codecs, Form.tp_Startup, Form.tp_GPO, Form.tp_Patrimony}, Form.tabc_MachineInfo.TabPages.Cast(Of TabPage)().Skip(6))
                      Assert.Equal({"IgfxTray", "Atualizador", "Agenda", "Notas"}, OpenTab(9, Form.lv_Startup).Select(Function(r) r.Split("|"c)(0)))
                      SelectRow(Form.lv_Startup, "Atualizador")
                      Form.DeleteToolStripMenuItem1.PerformClick()
