@@ -21,12 +21,15 @@ Public Class StartTests
     <Fact>
     Public Sub SilentScanByAddressWritesTheHistoryAndExits()
         Dim history As String = Path.Combine(Path.GetDirectoryName(Program()), "XML", "comp_ESTACAO01.xml")
-        If File.Exists(history) Then File.Delete(history)
-        Using run As Process = Start("/ip 127.0.0.2 /silent")
-            Assert.True(run.WaitForExit(60000))
-            Assert.Equal(0, run.ExitCode)
-        End Using
-        Assert.Contains("ESTACAO01", File.ReadAllText(history))
+        ' The second start reads the settings that the first one saved.
+        For pass = 1 To 2
+            If File.Exists(history) Then File.Delete(history)
+            Using run As Process = Start("/ip 127.0.0.2 /silent")
+                Assert.True(run.WaitForExit(60000))
+                Assert.Equal(0, run.ExitCode)
+            End Using
+            Assert.Contains("ESTACAO01", File.ReadAllText(history))
+        Next
         ' The log folder, saved on exit, is in the user's settings file for the next start.
         Dim settings As String = Directory.GetFiles(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Prirator Control"), "user.config", SearchOption.AllDirectories).Single()
         Assert.Contains("Prirator Control\log</value>", File.ReadAllText(settings))

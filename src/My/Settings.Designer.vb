@@ -17,6 +17,11 @@ Namespace My
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
         If My.Application.SaveMySettingsOnExit Then
+            ' Mono writes a setting still at its default as an empty value, which the next start
+            ' would read in place of the default, so each setting is given its own value first.
+            For Each value As Global.System.Configuration.SettingsPropertyValue In My.Settings.PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
             My.Settings.Save()
         End If
     End Sub
