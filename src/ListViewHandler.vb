@@ -533,32 +533,32 @@ Public NotInheritable Class ListViewHandler
 #End Region
 #Region "Favoritos"
     Public Shared Sub GetFavourites()
-        Dim regKeyhklm As RegistryKey = Nothing
-        Dim regKeyhklmOpenSubKey As RegistryKey = Nothing
+        Dim regKeyHkcu As RegistryKey = Nothing
+        Dim favouritesKey As RegistryKey = Nothing
         Dim ex As Exception
         ' Favourites live under HKEY_CURRENT_USER, so each Windows user has their own list.
-        regKeyhklm = Registry.CurrentUser
+        regKeyHkcu = Registry.CurrentUser
         Try
-            regKeyhklmOpenSubKey = regKeyhklm.OpenSubKey("Software\\Prirator Control\\Favourites")
+            favouritesKey = regKeyHkcu.OpenSubKey("Software\\Prirator Control\\Favourites")
         Catch ex
         End Try
         NewMainForm.lv_Favourites.Items.Clear()
         ' Each value name under the key is one favourite machine, and the value data is not read.
         ' A missing key, an unreadable key or a key with no values leads to CreateSubKey.
         ' CreateSubKey also opens an existing key.
-        If Not regKeyhklmOpenSubKey Is Nothing AndAlso regKeyhklmOpenSubKey.GetValueNames.Length > 0 Then
+        If Not favouritesKey Is Nothing AndAlso favouritesKey.GetValueNames.Length > 0 Then
             If NewMainForm.lv_Favourites.Columns.Count = 0 Then
                 Dim Headers_Fav() As String = {"Máquina"}
                 AddColumnHeaders(Headers_Fav, NewMainForm.lv_Favourites)
             End If
-            For Each name As String In regKeyhklmOpenSubKey.GetValueNames()
+            For Each name As String In favouritesKey.GetValueNames()
                 AddListViewItem(NewMainForm.lv_Favourites, "ico_computer", name, String.Empty)
             Next
         Else
-            regKeyhklm.CreateSubKey("Software\\Prirator Control\\Favourites").Close()
+            regKeyHkcu.CreateSubKey("Software\\Prirator Control\\Favourites").Close()
         End If
-        If regKeyhklmOpenSubKey IsNot Nothing Then regKeyhklmOpenSubKey.Close()
-        regKeyhklm = Nothing
+        If favouritesKey IsNot Nothing Then favouritesKey.Close()
+        regKeyHkcu = Nothing
     End Sub
 #End Region
 #Region "Misc"

@@ -124,11 +124,11 @@ Partial Public Class NewMainForm
 
     Private Sub WebSearch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GoogleServiceToolStripMenuItem.Click, GoogleProcessToolStripMenuItem.Click, GoogleThisEntryToolStripMenuItem.Click
         If sender Is GoogleServiceToolStripMenuItem Then
-            GoogleSomething(lv_Services.SelectedItems(0).Text)
+            SearchGoogle(lv_Services.SelectedItems(0).Text)
         ElseIf sender Is GoogleProcessToolStripMenuItem Then
-            GoogleSomething(lv_Processes.SelectedItems(0).Text)
+            SearchGoogle(lv_Processes.SelectedItems(0).Text)
         Else
-            GoogleSomething(lv_Startup.SelectedItems(0).Text)
+            SearchGoogle(lv_Startup.SelectedItems(0).Text)
         End If
     End Sub
 
@@ -165,7 +165,7 @@ Partial Public Class NewMainForm
     End Sub
 
     Private Sub Link_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UtilsrctrlxToolStripMenuItem.Click, TaskSchedulerClassToolStripMenuItem.Click
-        GoogleSomething(CType(sender, ToolStripItem).Text)
+        SearchGoogle(CType(sender, ToolStripItem).Text)
     End Sub
 
 #End Region

@@ -98,9 +98,9 @@ Partial Public Class NewMainForm
             'The Following reads the list of Domains configured in the AD Server, located using the Configuration naming context box path obtained above.
             ADpropstoload = New String(1) {"dnsroot", "ncname"}
             'We have to locate each domain by finding the cross references under the Partitions configuration naming context on the AD Server. Partitions reprents all the domains in the AD Tree.
-            src = Non_Form_Routines.SearchActiveDirectory(ConfigurationNamingContextLDAPPath, "(&(objectcategory=crossRef)(systemFlags=3))", SearchScope.Subtree, "dnsroot", SortDirection.Ascending, ADpropstoload)
+            searchResults = Non_Form_Routines.SearchActiveDirectory(ConfigurationNamingContextLDAPPath, "(&(objectcategory=crossRef)(systemFlags=3))", SearchScope.Subtree, "dnsroot", SortDirection.Ascending, ADpropstoload)
             Dim sresult As SearchResult
-            For Each sresult In src 'This loop adds all the domains in the AD to the Domain list  'We now save this "combobox.item" into a combobox. 
+            For Each sresult In searchResults 'This loop adds all the domains in the AD to the Domain list  'We now save this "combobox.item" into a combobox. 
                 ' The upper-cased dnsRoot is shown. The tag keeps ncName, the domain's
                 ' distinguished name, which BuildTreeView later uses as the search path.
                 cbo_Item = New ComboBoxItem(Non_Form_Routines.GetProperty(sresult, "dnsRoot").ToUpper(System.Globalization.CultureInfo.CurrentCulture), Non_Form_Routines.GetProperty(sresult, "ncName"))
@@ -155,8 +155,8 @@ Partial Public Class NewMainForm
     Private Sub BuildTreeView(ByVal DomainLDAPPath As String, ByVal AfterDomainSelect As Boolean)
         ADpropstoload = New String() {"name", "objectclass", "objectcategory", "DistinguishedName", "userAccountControl"} 'First we load the list of properties that we wish to load during an AD search 
         'This will help with the treeview objects, allowing us to query and list all UO's defined in the AD, list all computers in the OU, query the actual computer for its status and settings.
-        src = Non_Form_Routines.SearchActiveDirectory(DomainLDAPPath, "(|(objectclass=organizationalUnit)(objectclass=container)(objectcategory=computer))", SearchScope.OneLevel, "name", SortDirection.Ascending, ADpropstoload) 'The search filter shows all computers and UO's
-        Non_Form_Routines.WriteLog("Lista montada: Total de UOs encontrados = " & src.Count.ToString)
+        searchResults = Non_Form_Routines.SearchActiveDirectory(DomainLDAPPath, "(|(objectclass=organizationalUnit)(objectclass=container)(objectcategory=computer))", SearchScope.OneLevel, "name", SortDirection.Ascending, ADpropstoload) 'The search filter shows all computers and UO's
+        Non_Form_Routines.WriteLog("Lista montada: Total de UOs encontrados = " & searchResults.Count.ToString)
         'The following code compiles a list of UO's in the domain and then lists them in the treeview
         Dim OUNode As New TreeNode
         ' The dictionary is cleared on every call, so it holds only the computers of the level
@@ -164,7 +164,7 @@ Partial Public Class NewMainForm
         LdapPathDictionary.Clear()
         ' The loop variable is the form's public sresult field, not a local, so after the loop
         ' that field holds the last search result.
-        For Each sresult In src
+        For Each sresult In searchResults
             With tv_OUList
                 ' Entries with an empty name get no node, but they are still counted in the status
                 ' text below.
@@ -206,7 +206,7 @@ Partial Public Class NewMainForm
                 End If
             End With
         Next
-        UpdateStatusStripLabel(src.Count.ToString & " registros encontrados")
+        UpdateStatusStripLabel(searchResults.Count.ToString & " registros encontrados")
     End Sub
 
     Private Sub cmb_Domainlist_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_Domainlist.SelectionChangeCommitted

@@ -71,25 +71,25 @@ Partial Public Class NewMainForm
         Dim SubData As DataSet = CType(e.Result, DataSet)
         '===
         WriteLog("Número total de processos = " & SubData.Tables(0).Rows.Count.ToString())
-        Dim pmy_image As Icon
+        Dim processIcon As Icon
         '***Loop pelo datatable que passou pelo dataset
         For Each subdtrow As DataRow In SubData.Tables(0).Rows
             '===
-            pmy_image = Nothing
-            ' Any failure while reading or adding the icon is ignored. pmy_image is reset just
+            processIcon = Nothing
+            ' Any failure while reading or adding the icon is ignored. processIcon is reset just
             ' above, so a process whose icon cannot be read never inherits the previous process's
             ' icon and gets the stock icon instead.
             Try
                 '***Obtém o ícone do processo
-                pmy_image = NativeMethods.GetIconFromFile(subdtrow.Item(1).ToString)
+                processIcon = NativeMethods.GetIconFromFile(subdtrow.Item(1).ToString)
                 '===
                 '***Adiciona na lista de imagens
-                ImageList1.Images.Add(pmy_image)
+                ImageList1.Images.Add(processIcon)
                 '===
             Catch ex As Exception
             End Try
             '***qualquer um dos processos abaixo adicionam o item na listview
-            If pmy_image Is Nothing Then
+            If processIcon Is Nothing Then
                 ListViewHandler.AddListViewItem(lv_Processes, "ico_NoProcessIcon", subdtrow.Item(0).ToString, subdtrow.Item(1).ToString, subdtrow.Item(2).ToString, subdtrow.Item(3).ToString, subdtrow.Item(4).ToString)
             Else
                 ' The icon was just appended to ImageList1, so the last index points to it. The

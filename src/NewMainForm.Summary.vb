@@ -16,7 +16,7 @@ Partial Public Class NewMainForm
 
     'Gets all sections of the system summary
     Private Sub GetSummaryInfo()
-        Dim fileContents As Collections.Generic.Dictionary(Of String, String)
+        Dim mappedDrives As Collections.Generic.Dictionary(Of String, String)
         WriteLog("Obtendo informação resumida de processo para " & Me.ComputerBeingScanned)
 
         lv_Summary.Items.Clear()      'Remove all items from the ListView
@@ -43,7 +43,7 @@ Partial Public Class NewMainForm
         Dim grp_Printers As ListViewGroup = ListViewHandler.CreateGroup("Impressoras", lv)
 
 
-        Dim MB_avail As String
+        Dim TotalMB_string As String
         Dim numAvailMB As Int64 = 0
         Dim DomainRole As String = String.Empty
         Dim OSversion As String = String.Empty
@@ -82,8 +82,8 @@ Partial Public Class NewMainForm
                 ' TotalPhysicalMemory is in bytes, and 8589934592 / 1024 / 1024 = 8192 MB, rounded
                 ' to a whole number.
                 Dim formattedMB As String = Math.Round(numMB / 1024 / 1024, 0)
-                MB_avail = formattedMB.ToString & " MB"
-                ListViewHandler.AddListViewItem(lv, "ico_ram", grp_WMIComp, "RAM Total", New String() {MB_avail})
+                TotalMB_string = formattedMB & " MB"
+                ListViewHandler.AddListViewItem(lv, "ico_ram", grp_WMIComp, "RAM Total", New String() {TotalMB_string})
                 ListViewHandler.AddListViewItem(lv, "ico_ram", grp_WMIComp, "Total RAM disponível", New String() {AvailMB_string})
                 ListViewHandler.AddListViewItem(lv, "ico_network", grp_WMIComp, "Domínio de Logon", New String() {obj("Domain")})
                 ' This maps the WMI DomainRole codes 0 to 5, and any other code leaves the role
@@ -330,16 +330,16 @@ Partial Public Class NewMainForm
             Dim ipaddr As String = String.Empty
             Dim gateway() As String
             Dim DNS() As String
-            Dim ipenbled As Boolean
+            Dim dhcpEnabled As Boolean
             Dim nicicontxt As String
             Dim nicdesc As String
             For Each obj In WW.NetworkInfo
                 ' The value is compared as text, so DHCP counts as enabled only when its string
                 ' form is exactly "True".
                 If obj("DHCPEnabled").ToString.Equals("True") Then
-                    ipenbled = True
+                    dhcpEnabled = True
                 Else
-                    ipenbled = False
+                    dhcpEnabled = False
                 End If
 
                 nicdesc = obj("Caption")
@@ -366,14 +366,14 @@ Partial Public Class NewMainForm
                     ' that throws, and the catch ends the rest of the network section.
                     ListViewHandler.AddListViewItem(lv, nicicontxt, grp_NICinfo, "Cont. de Rede", New String() {nicdesc.Substring(11)})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Endereço MAC", New String() {obj("MACAddress")})
-                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "DHCP habilitado", New String() {ipenbled.ToString})
+                    ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "DHCP habilitado", New String() {dhcpEnabled.ToString})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Endereço IP", New String() {ipaddr})
                     ' Only the first gateway and the first DNS server are shown. An adapter with
                     ' none configured shows an empty value.
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Gateway padrão", New String() {If(gateway Is Nothing, String.Empty, gateway(0))})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor DNS", New String() {If(DNS Is Nothing, String.Empty, DNS(0))})
                     ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor WINS", New String() {obj("WINSPrimaryServer")})
-                    If ipenbled Then
+                    If dhcpEnabled Then
                         ListViewHandler.AddListViewItem(lv, "ico_info", grp_NICinfo, "Servidor DHCP", New String() {obj("DHCPServer")})
                     End If
                 Next
@@ -450,14 +450,14 @@ Partial Public Class NewMainForm
             Try
                 ' Using disposes the reader once the drives are read.
                 Using currentMappedDrivesAndLI As New MappedDrivesAndLoggedOnUser(WW)
-                    fileContents = currentMappedDrivesAndLI.GetMappedDrives
+                    mappedDrives = currentMappedDrivesAndLI.GetMappedDrives
 
                     ' An empty dictionary yields one placeholder row instead of no rows.
-                    If fileContents.Keys.Count = 0 Then
+                    If mappedDrives.Keys.Count = 0 Then
                         ListViewHandler.AddListViewItem(Me.lv_Summary, "ico_info", grp_Mapped, "Nenhuma unidade mapeada", _
                                 New String() {""})
                     Else
-                        For Each keyPair In fileContents
+                        For Each keyPair In mappedDrives
                             ListViewHandler.AddListViewItem(Me.lv_Summary, "ico_mapped", grp_Mapped, keyPair.Key & ":", New String() {keyPair.Value})
                         Next
                     End If

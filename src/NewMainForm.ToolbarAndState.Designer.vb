@@ -80,10 +80,10 @@ Partial Class NewMainForm
 
     Public Property RootLDAP() As DirectoryServices.DirectoryEntry
         Get
-            Return ldappath
+            Return m_RootLDAP
         End Get
         Set(ByVal value As DirectoryServices.DirectoryEntry)
-            ldappath = value
+            m_RootLDAP = value
         End Set
     End Property
 

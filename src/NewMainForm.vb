@@ -50,13 +50,13 @@ Partial Public Class NewMainForm
     ''' <summary>
     ''' DirectoryEntry is IDisposable as well. It is Nothing until assigned.
     ''' </summary>
-    Private ldappath As DirectoryServices.DirectoryEntry
+    Private m_RootLDAP As DirectoryServices.DirectoryEntry
     Private computerldappath As String ' Full LDAP path to the computer.
     ''' <summary>
     ''' SearchResultCollection holds unmanaged directory resources and is IDisposable. Whoever
     ''' replaces this reference is responsible for disposing the previous collection.
     ''' </summary>
-    Private src As DirectoryServices.SearchResultCollection
+    Private searchResults As DirectoryServices.SearchResultCollection
     ''' <summary>
     ''' Nothing until an array is assigned, so indexing or taking Length before that throws.
     ''' </summary>

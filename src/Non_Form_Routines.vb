@@ -663,10 +663,10 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' <param name="Message">What we want to write</param>
     ''' <remarks></remarks>
     Public Shared Sub WriteLog(ByVal Message As String)
-        Dim MyTracer As New DirectoryInfo(My.Settings.LogFileFolder)
+        Dim logFolder As New DirectoryInfo(My.Settings.LogFileFolder)
 
-        If Not MyTracer.Exists Then
-            MyTracer.Create()
+        If Not logFolder.Exists Then
+            logFolder.Create()
         End If
 
         Try
@@ -1040,7 +1040,7 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' </summary>
     ''' <param name="searchstring"></param>
     ''' <remarks></remarks>
-    Public Shared Sub GoogleSomething(ByVal searchstring As String)
+    Public Shared Sub SearchGoogle(ByVal searchstring As String)
         Process.Start("http://www.google.com/search?hl=en&q=" & searchstring & "&btnG=Google+Search&meta=")
     End Sub
 #End Region

@@ -142,7 +142,7 @@ Partial Public Class ScheduledTasksForm
                     ShowError(ex.Message)
                     Return
                 End Try
-                GetScheduleTasks(task)
+                ShowTaskProperties(task)
             End If
         End If
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class ScheduledTasksForm
     ' 3.  Run on the last Friday of each month.  
     Private Sub CreateMonthlyTask(ByVal t As Task)
         'This is where we decide whether it is the non-day specific monthly task or the dow task
-        Dim WhichWeek As WhichWeek
+        Dim week As WhichWeek
 
         ' rb_WhichWeek selects a weekday-in-a-week trigger, such as the second Tuesday. Otherwise
         ' the trigger uses the checked days of the month and months.
@@ -41,18 +41,18 @@ Partial Public Class ScheduledTasksForm
 
                 ' which week
                 Select Case .cmb_WhichWeek.Text
-                    ' If no Case matches, WhichWeek keeps the default value of its type.
-                    Case "first" : WhichWeek = WhichWeek.FirstWeek
-                    Case "second" : WhichWeek = WhichWeek.SecondWeek
-                    Case "third" : WhichWeek = WhichWeek.ThirdWeek
-                    Case "fourth" : WhichWeek = WhichWeek.FourthWeek
-                    Case "last" : WhichWeek = WhichWeek.LastWeek
+                    ' If no Case matches, week keeps the default value of its type.
+                    Case "first" : week = WhichWeek.FirstWeek
+                    Case "second" : week = WhichWeek.SecondWeek
+                    Case "third" : week = WhichWeek.ThirdWeek
+                    Case "fourth" : week = WhichWeek.FourthWeek
+                    Case "last" : week = WhichWeek.LastWeek
                 End Select
             End With
 
             ' Only the hour and minute are taken. For example, 14:35:20 becomes 14 and 35. Hour
             ' (0-23) and Minute (0-59) always fit in a Short.
-            Dim mdt As New MonthlyDOWTrigger(CShort(dtp_StartTime.Value.Hour), CShort(dtp_StartTime.Value.Minute), DOW, WhichWeek, GetMonths())
+            Dim mdt As New MonthlyDOWTrigger(CShort(dtp_StartTime.Value.Hour), CShort(dtp_StartTime.Value.Minute), DOW, week, GetMonths())
             ' .Date drops the time part, so the trigger begins at midnight of the chosen day.
             mdt.BeginDate = dtp_SchTaskStart.Value.Date
             ' An end date is set only while the end picker is enabled, which
@@ -126,7 +126,7 @@ Partial Public Class ScheduledTasksForm
     End Function
 #End Region
 
-    Public Sub GetScheduleTasks(ByVal SchTask As Task)
+    Public Sub ShowTaskProperties(ByVal SchTask As Task)
         lv_Output.Items.Clear()
         ListViewHandler.AddListViewItem(lv_Output, "Nome: ", SchTask.Name)
         ListViewHandler.AddListViewItem(lv_Output, "Linha de Comando: ", SchTask.ApplicationName & " " & SchTask.Parameters)
@@ -187,11 +187,11 @@ Partial Public Class ScheduledTasksForm
     End Function
 
     ' This sub is used to enable the checkboxes in the monthly settings
-    Private Sub EnableOrDisableCheckBoxes(ByVal container As Control, ByVal CheckedState As Boolean)
+    Private Sub EnableOrDisableCheckBoxes(ByVal container As Control, ByVal enabled As Boolean)
         ' Only direct children are affected. CheckBoxes inside nested containers keep their state.
         For Each ctl As Control In container.Controls
             Dim chkBox As CheckBox = TryCast(ctl, CheckBox)
-            If chkBox IsNot Nothing Then chkBox.Enabled = CheckedState
+            If chkBox IsNot Nothing Then chkBox.Enabled = enabled
         Next
     End Sub
 

@@ -58,16 +58,15 @@ Public Class ServicesHandler
         ' With no Catch, a WMI error leaves this method after disposal, and the status label and
         ' cursor are not reset.
         Try
-            Dim objOgtParams As ManagementBaseObject = Nothing
-            objOgtParams = objwmiservice.GetMethodParameters("ChangeStartMode")
+            Dim objInParams As ManagementBaseObject = objwmiservice.GetMethodParameters("ChangeStartMode")
 
             ' starttype is passed unchanged as the StartMode argument of the WMI ChangeStartMode
             ' method.
-            objOgtParams("StartMode") = starttype
+            objInParams("StartMode") = starttype
 
-            Dim objOPutParams As ManagementBaseObject = objwmiservice.InvokeMethod("ChangeStartMode", objOgtParams, Nothing)
+            Dim objOutParams As ManagementBaseObject = objwmiservice.InvokeMethod("ChangeStartMode", objInParams, Nothing)
             ' A non-zero ReturnValue is the service's refusal, such as 2 for access denied.
-            If CUInt(objOPutParams("ReturnValue")) <> 0 Then ShowError("Incapaz de alterar o modo inicial de " & servicename)
+            If CUInt(objOutParams("ReturnValue")) <> 0 Then ShowError("Incapaz de alterar o modo inicial de " & servicename)
         Finally
             If Not (objwmiservice Is Nothing) Then
                 objwmiservice.Dispose()
@@ -83,7 +82,7 @@ Public Class ServicesHandler
         Dim objwmiservice As ManagementObject = New ManagementObject("\\" & target & "\root\CIMV2:Win32_Service.Name=""" & servicename & """")
         ' A WMI error here also skips the status label and cursor reset below.
         Try
-            Dim objOPutParams As ManagementBaseObject = objwmiservice.InvokeMethod("Delete", Nothing, Nothing)
+            objwmiservice.InvokeMethod("Delete", Nothing, Nothing)
         Finally
             If Not (objwmiservice Is Nothing) Then objwmiservice.Dispose()
         End Try

@@ -23,7 +23,7 @@ Friend NotInheritable Class SoftwareRoutines
         Const regpath As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\"
         ' StdRegProv lives in root\default. The connection options come from the shared WMI
         ' wrapper.
-        Dim madescope As New ManagementScope("\\" & NewMainForm.ComputerBeingScanned & "\root\default", NewMainForm.WW.WMIConnectionOptions)
+        Dim registryScope As New ManagementScope("\\" & NewMainForm.ComputerBeingScanned & "\root\default", NewMainForm.WW.WMIConnectionOptions)
         Dim subkeys As String() = Nothing
         Dim keyname As String = String.Empty
         Dim softname As String = String.Empty
@@ -31,7 +31,7 @@ Friend NotInheritable Class SoftwareRoutines
         Dim company As String = String.Empty
         Dim installdir As String = String.Empty
         Dim uninstallstring As String = String.Empty
-        Dim quietversion As String = String.Empty
+        Dim quietuninstall As String = String.Empty
         NewMainForm.lv_Software.Items.Clear()
         NewMainForm.lv_Software.Update()
 
@@ -40,7 +40,7 @@ Friend NotInheritable Class SoftwareRoutines
         'https://msdn.microsoft.com/en-us/library/windows/desktop/aa390389(v=vs.85).aspx
         Try
             objManagementClass = New ManagementClass("stdRegProv")
-            objManagementClass.Scope = madescope
+            objManagementClass.Scope = registryScope
             objManagementBaseObject = objManagementClass.GetMethodParameters("EnumKey")
             ' Root key HKEY_LOCAL_MACHINE. The same value is used in ReturnRegistryStringValue.
             objManagementBaseObject.SetPropertyValue("hDefKey", CLng("&H" & Hex(&H80000002)))
@@ -80,18 +80,18 @@ Friend NotInheritable Class SoftwareRoutines
                             uninstallstring = "N/A"
                         End If
 
-                        quietversion = ReturnRegistryStringValue(regpath & keyname, "QuietUninstallString")
+                        quietuninstall = ReturnRegistryStringValue(regpath & keyname, "QuietUninstallString")
                         ' For msiexec entries, the quiet command is always built from
                         ' UninstallString, and any QuietUninstallString is ignored.
                         If uninstallstring.ToLower.StartsWith("msiexec") Then
-                            quietversion = uninstallstring & " /qn /norestart"
-                        ElseIf quietversion = "" Then
-                            quietversion = "N/A"
+                            quietuninstall = uninstallstring & " /qn /norestart"
+                        ElseIf quietuninstall = "" Then
+                            quietuninstall = "N/A"
                         End If
 
                         ' Column order matters: SubItems(4) is the uninstall command and
                         ' SubItems(5) the quiet one, read by index below.
-                        AddListViewItem(NewMainForm.lv_Software, "ico_soft", softname, version, company, installdir, uninstallstring, quietversion)
+                        AddListViewItem(NewMainForm.lv_Software, "ico_soft", softname, version, company, installdir, uninstallstring, quietuninstall)
 
                     End If
                 End If

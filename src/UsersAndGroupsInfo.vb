@@ -40,10 +40,10 @@ Public NotInheritable Class UsersAndGroupsInfo
     Private Shared Sub GetUsersFromGroup(ByVal group As String, ByVal lvg As ListViewGroup)
         Dim icon As String = String.Empty
         Dim user As String
-        Dim DirectoryEntry As New DirectoryEntry("WinNT://" & NewMainForm.ComputerBeingScanned & "/" & group & ",group")
+        Dim groupEntry As New DirectoryEntry("WinNT://" & NewMainForm.ComputerBeingScanned & "/" & group & ",group")
 
         Try
-            For Each member As Object In DirectoryEntry.Invoke("members", Nothing)
+            For Each member As Object In groupEntry.Invoke("members", Nothing)
                 Dim de2 As New DirectoryEntry(member)
                 ' Members from the scanned computer show a bare name; others get "PARENT\name".
                 ' The match is against ComputerBeingScanned as given, so it must be uppercase.
@@ -74,8 +74,8 @@ Public NotInheritable Class UsersAndGroupsInfo
             End If
 
         Finally
-            If DirectoryEntry IsNot Nothing Then
-                DirectoryEntry.Dispose()
+            If groupEntry IsNot Nothing Then
+                groupEntry.Dispose()
             End If
         End Try
     End Sub

@@ -35,36 +35,31 @@ Public NotInheritable Class WMIWrapper
 
     Public ReadOnly Property SummaryInfo() As ManagementObjectCollection
         Get
-            Dim queryText As String = "select * from Win32_ComputerSystem"
-            Return RunQuery(queryText)
+            Return RunQuery("select * from Win32_ComputerSystem")
         End Get
     End Property
 
     Public ReadOnly Property TimeZoneInfo() As ManagementObjectCollection
         Get
-            Dim queryText As String = "select * from Win32_Timezone"
-            Return RunQuery(queryText)
+            Return RunQuery("select * from Win32_Timezone")
         End Get
     End Property
 
     Public ReadOnly Property MemoryInfo() As ManagementObjectCollection
         Get
-            Dim QueryText As String = "select * from  Win32_PerfFormattedData_PerfOS_Memory"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from  Win32_PerfFormattedData_PerfOS_Memory")
         End Get
     End Property
 
     Public ReadOnly Property BIOSInfo() As ManagementObjectCollection
         Get
-            Dim QueryText As String = "select * from Win32_BIOS"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from Win32_BIOS")
         End Get
     End Property
 
     Public ReadOnly Property SMBIOSInfo() As ManagementObjectCollection
         Get
-            Dim QueryText As String = "select * from Win32_SystemEnclosure"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from Win32_SystemEnclosure")
         End Get
     End Property
 
@@ -77,10 +72,10 @@ Public NotInheritable Class WMIWrapper
     Public ReadOnly Property SensorInfo() As ManagementObjectCollection
         Get
             'Temperature Sensors
-            Dim ManagementScope2 As New ManagementScope(("\\" & computername & "\root\WMI"), WMIConnectionOptions)
+            Dim scope As New ManagementScope(("\\" & computername & "\root\WMI"), WMIConnectionOptions)
             ' Thermal zones live in root\WMI, not cimv2, so a separate scope with the same
             ' options is needed.
-            Return RunQuery("select * from MSAcpi_ThermalZoneTemperature", ManagementScope2)
+            Return RunQuery("select * from MSAcpi_ThermalZoneTemperature", scope)
         End Get
     End Property
 
@@ -99,15 +94,13 @@ Public NotInheritable Class WMIWrapper
     Public ReadOnly Property DisplayInfo() As ManagementObjectCollection
         Get
             ' Availability 3 is Running/Full Power, so inactive adapters are skipped.
-            Dim QueryText As String = "select * from Win32_VideoController Where Availability=3"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from Win32_VideoController Where Availability=3")
         End Get
     End Property
 
     Public ReadOnly Property MultimediaInfo() As ManagementObjectCollection
         Get
-            Dim QueryText As String = "select * from Win32_SoundDevice"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from Win32_SoundDevice")
         End Get
     End Property
 
@@ -115,16 +108,14 @@ Public NotInheritable Class WMIWrapper
         Get
             ' Limits the list to adapters with IP bound, which skips virtual and unbound
             ' entries.
-            Dim QueryText As String = "select * from Win32_NetworkAdapterConfiguration where IPEnabled=TRUE"
-            Return RunQuery(QueryText)
+            Return RunQuery("select * from Win32_NetworkAdapterConfiguration where IPEnabled=TRUE")
         End Get
     End Property
 
     Public ReadOnly Property LocalDrivesInfo() As ManagementObjectCollection
         Get
             ' DriveType 3 is a local fixed disk.
-            Dim queryText As String = "select * from Win32_LogicalDisk Where DriveType = 3"
-            Return RunQuery(queryText)
+            Return RunQuery("select * from Win32_LogicalDisk Where DriveType = 3")
         End Get
     End Property
 
@@ -136,15 +127,13 @@ Public NotInheritable Class WMIWrapper
 
     Public ReadOnly Property SharesInfo() As ManagementObjectCollection
         Get
-            Dim queryText As String = "select * from Win32_Share"
-            Return RunQuery(queryText)
+            Return RunQuery("select * from Win32_Share")
         End Get
     End Property
 
     Public ReadOnly Property PrinterInfo() As ManagementObjectCollection
         Get
-            Dim queryText As String = "select * from Win32_Printer"
-            Return RunQuery(queryText)
+            Return RunQuery("select * from Win32_Printer")
         End Get
     End Property
 
@@ -157,8 +146,7 @@ Public NotInheritable Class WMIWrapper
 
     Public ReadOnly Property RSOPInfo() As ManagementObjectCollection
         Get
-            Dim queryText As String = "Select * from RSOP_GPO"
-            Return RunQuery(queryText)
+            Return RunQuery("Select * from RSOP_GPO")
         End Get
     End Property
 
@@ -232,15 +220,15 @@ Public NotInheritable Class WMIWrapper
             WMIScope.Connect()
         Catch ex As ManagementException When ex.ErrorCode = ManagementStatus.AccessDenied
             ' Handles access denied errors
-            Dim temp As String = String.Empty
+            Dim userName As String = String.Empty
             ' With no alternate user ID configured, the message names the current Windows
             ' user. Comparing Nothing with String.Empty is True in VB.
             If My.Settings.WMIUserID = String.Empty Then
-                temp = My.User.Name.ToUpper(CultureInfo.CurrentCulture)
+                userName = My.User.Name.ToUpper(CultureInfo.CurrentCulture)
             Else
-                temp = My.Settings.WMIUserID.ToUpper(CultureInfo.CurrentCulture)
+                userName = My.Settings.WMIUserID.ToUpper(CultureInfo.CurrentCulture)
             End If
-            MessageBox.Show(temp & " has insufficient rights on " & computername, "Access Denied", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(userName & " has insufficient rights on " & computername, "Access Denied", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             WriteLog("WMI error: Access denied")
 
         Catch ex As Exception
@@ -286,31 +274,31 @@ Public NotInheritable Class WMIWrapper
     End Function
 
     Public Function GetIEInfo() As ManagementObjectCollection
-        Dim ManagementScope2 As New ManagementScope(("\\" & computername & "\root\cimv2\Applications\MicrosoftIE"), WMIConnectionOptions)
-        Return RunQuery("select * from MicrosoftIE_Summary", ManagementScope2)
+        Dim scope As New ManagementScope(("\\" & computername & "\root\cimv2\Applications\MicrosoftIE"), WMIConnectionOptions)
+        Return RunQuery("select * from MicrosoftIE_Summary", scope)
     End Function
 
     ''' <summary>
     ''' Accepts "computer" or "user". Any other value leaves the path as just \\computername.
     ''' </summary>
     Public Function GetGPOS(ByVal GPOType As String) As ManagementObjectCollection
-        Dim r As String = String.Empty
+        Dim rsopNamespace As String = String.Empty
         Select Case GPOType
             Case "computer"
-                r = "\root\rsop\computer"
+                rsopNamespace = "\root\rsop\computer"
             Case "user"
                 ' RSoP user namespaces use the SID with underscores, for example S-1-5-21
                 ' becomes S_1_5_21.
-                r = "\root\rsop\user\" & NewMainForm.LoggedUserSID.Replace("-", "_")
+                rsopNamespace = "\root\rsop\user\" & NewMainForm.LoggedUserSID.Replace("-", "_")
         End Select
 
-        Dim ManagementScope2 As New ManagementScope("\\" & computername & r, WMIConnectionOptions)
-        Return RunQuery("select * from RSOP_GPO", ManagementScope2)
+        Dim scope As New ManagementScope("\\" & computername & rsopNamespace, WMIConnectionOptions)
+        Return RunQuery("select * from RSOP_GPO", scope)
     End Function
 
     Public Function GetStartupItems() As ManagementObjectCollection
-        Dim temp As String = EscapeWql(NewMainForm.LoggedUserDomain) & "\\" & EscapeWql(NewMainForm.LoggedUserID)
-        Return RunQuery("Select * from Win32_StartupCommand Where User = 'All Users' Or User ='" & temp & "'")
+        Dim startupUser As String = EscapeWql(NewMainForm.LoggedUserDomain) & "\\" & EscapeWql(NewMainForm.LoggedUserID)
+        Return RunQuery("Select * from Win32_StartupCommand Where User = 'All Users' Or User ='" & startupUser & "'")
     End Function
 
     Public Function GetEventLogs(ByVal log As String) As ManagementObjectCollection
