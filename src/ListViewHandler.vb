@@ -521,7 +521,7 @@ Public NotInheritable Class ListViewHandler
                             ' Tag carries the full path of the saved scan for this row.
                             .Tag = FI.FullName
                             .SubItems.Add(FI.LastWriteTime.ToString)
-                            .SubItems.Add(FI.FullName.ToString)
+                            .SubItems.Add(FI.FullName)
                         End With
                         NewMainForm.lv_XML.Items.Add(lvi)
                     End If

@@ -97,9 +97,7 @@ Public Class ManageCustomActions
 
         Dim NewCA As New New_Custom_Action
         NewCA.Text = "Define New Custom Action"
-        Dim Response As DialogResult = NewCA.ShowDialog()
-
-        If Response = Windows.Forms.DialogResult.OK Then
+        If NewCA.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Drop the placeholder before the first real action is added.
             If NoActionsDefined Then
                 Me.lv_CAItems.Items.Clear()
@@ -159,9 +157,7 @@ Public Class ManageCustomActions
             ChangeCA.radio_Local.Checked = False
             ChangeCA.radio_Remote.Checked = True
         End If
-        Dim Response As DialogResult = ChangeCA.ShowDialog()
-
-        If Response = Windows.Forms.DialogResult.OK Then
+        If ChangeCA.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             If ChangeCA.radio_Local.Checked Then
                 Target = "Local"

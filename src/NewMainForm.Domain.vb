@@ -266,7 +266,7 @@ Partial Public Class NewMainForm
                     ComputerBeingScanned = .Text
                     If e.Button = Windows.Forms.MouseButtons.Right Then
                         'Show that menu item
-                        cms_Management.Items(3).Enabled = True
+                        mnui_Reboot.Enabled = True
                         cms_Management.Show(tv_OUList, e.Location)
                     Else
                         ComputerBeingScannedLDAPPath = tv_OUList.SelectedNode.Name

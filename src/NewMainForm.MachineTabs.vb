@@ -406,7 +406,7 @@ Partial Public Class NewMainForm
             If Not ReportDataSet.Tables("Services") Is Nothing Then
                 ListViewHandler.ReloadListviewFromXML(lv_Services, "Services", False, ReportDataSet)
                 '***Habilita a opção no contextmenu
-                Services_ContextMenu.Items(2).Enabled = True
+                GoogleServiceToolStripMenuItem.Enabled = True
                 '===
             Else
                 'Notifica a ausência de dados na listview
@@ -421,7 +421,7 @@ Partial Public Class NewMainForm
             If Not ReportDataSet.Tables("Processes") Is Nothing Then
                 ListViewHandler.ReloadListviewFromXML(lv_Processes, "Processes", False, ReportDataSet)
                 'enable desired option on contextmenu
-                Processes_ContextMenu.Items(1).Enabled = True
+                GoogleProcessToolStripMenuItem.Enabled = True
             Else
                 ' Index 18 is passed as an image index, not as a key, so it depends on the order
                 ' of the list view's image list.
@@ -563,11 +563,8 @@ Partial Public Class NewMainForm
         Dim frm As New ManageCustomActions
         frm.ShowDialog()
         frm.Dispose()
-        ' The custom actions menu is found by position, at index 11 of cms_Management. Inserting
-        ' or removing an earlier item makes this cast target a different entry or fail. The
-        ' rebuild runs after ShowDialog returns, so it picks up whatever the dialog saved.
-        Dim itm As ToolStripMenuItem = CType(cms_Management.Items(11), ToolStripMenuItem)
-        RebuildCustomActions(itm)
+        ' The rebuild runs after ShowDialog returns, so it picks up whatever the dialog saved.
+        RebuildCustomActions(CustomActionsToolStripMenuItem)
 
     End Sub
 
@@ -747,7 +744,7 @@ Partial Public Class NewMainForm
         ' This expects a selected service. With none selected, SelectedItems(0) throws before
         ' ServiceControl runs. GetServices then starts a new query whose completed handler
         ' replaces the whole list.
-        ServicesHandler.ServiceControl(ComputerBeingScanned, lv_Services.SelectedItems(0).Text.ToString)
+        ServicesHandler.ServiceControl(ComputerBeingScanned, lv_Services.SelectedItems(0).Text)
         'Obriga uma atualizção na listview de services, em vez de esperar outras atualizações
         Non_Form_Routines.GetServices()
     End Sub

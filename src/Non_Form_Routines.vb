@@ -177,9 +177,7 @@ Partial Public NotInheritable Class Non_Form_Routines
 
 
         'Bind to the StdRegProv class
-        Dim classInstance As New Management.ManagementClass(regScope, regPath, Nothing)
-
-        Return classInstance
+        Return New Management.ManagementClass(regScope, regPath, Nothing)
 
 
     End Function
@@ -195,9 +193,7 @@ Partial Public NotInheritable Class Non_Form_Routines
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function ConfirmAction(ByVal msg As String) As System.Windows.Forms.DialogResult
-        Dim answer As DialogResult
-        answer = MessageBox.Show(msg, "Confirma ação", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        Return answer
+        Return MessageBox.Show(msg, "Confirma ação", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
     End Function
 
 #End Region
@@ -791,9 +787,7 @@ Partial Public NotInheritable Class Non_Form_Routines
     Public Shared Function IsAccountActive(ByVal userAccountControl As Integer) As Boolean
         ' 2 is the ACCOUNTDISABLE bit. For example, 514 (512 + 2) gives False and 512 gives True.
         Const userAccountDisable As Integer = 2
-        Dim result As Integer = userAccountControl And userAccountDisable
-
-        If result > 0 Then
+        If (userAccountControl And userAccountDisable) > 0 Then
             Return False
         Else
             Return True
@@ -938,23 +932,23 @@ Partial Public NotInheritable Class Non_Form_Routines
 
             'set column letter variable for Excel column addressing
             'start with the first letter
-            Dim sLetter As String = CType(Strings.ChrW(97 + sIndex), String)
+            Dim sLetter As String = ChrW(97 + sIndex)
 
             'if the col count is greater than 26 (ie. A-Z), then we
             'have to use a double letter for Excel column addressing.
             'This bit of code takes care of this.
             Dim iCount As Integer = 0
             While sIndex > 25
-                sIndex -= CType(26, Short)
+                sIndex -= 26
                 iCount += 1
             End While
             'The first letter is a higher value than 'a'
             If iCount > 0 Then
-                sLetter = CType(Strings.ChrW(96 + iCount), String) & CType(Strings.ChrW(97 + sIndex), String)
+                sLetter = ChrW(96 + iCount) & ChrW(97 + sIndex)
             End If
 
             'get the needed range
-            Dim rg As Excel.Range = XL.Range(sLetter & CType(1, String))
+            Dim rg As Excel.Range = XL.Range(sLetter & "1")
 
             'set the range value to the column text
             rg.Value = MyListView.Columns(i).Text
@@ -989,23 +983,23 @@ Partial Public NotInheritable Class Non_Form_Routines
 
                 'set column letter variable for Excel column addresing
                 'start with the first letter
-                Dim sLetter As String = CType(Strings.ChrW(97 + sIndex), String)
+                Dim sLetter As String = ChrW(97 + sIndex)
 
                 'if the col count is greater than 26 (ie. A-Z), then we
                 'have to use a double letter for Excel column addressing.
                 'This bit of code takes care of this.
                 Dim iCount As Integer = 0
                 While sIndex > 25
-                    sIndex -= CType(26, Short)
+                    sIndex -= 26
                     iCount += 1
                 End While
                 'first letter is higher than a
                 If iCount > 0 Then
-                    sLetter = CType(Strings.ChrW(96 + iCount), String) & CType(Strings.ChrW(97 + sIndex), String)
+                    sLetter = ChrW(96 + iCount) & ChrW(97 + sIndex)
                 End If
 
                 'get the needed range
-                Dim rg As Excel.Range = XL.Range(sLetter & CType(i, String))
+                Dim rg As Excel.Range = XL.Range(sLetter & i)
 
                 'set the range value to the item subitem text
                 rg.Value = item.SubItems(j).Text
@@ -1645,7 +1639,7 @@ Partial Public NotInheritable Class Non_Form_Routines
                 Dim RegistryOutputValue As UInt32 = oOutParams.Properties("ReturnValue").Value
 
                 ' Only a ReturnValue of 0 reads sValue; any other code leaves the empty string.
-                If RegistryOutputValue.ToString = 0 Then
+                If RegistryOutputValue = 0 Then
                     strReturnValue = oOutParams.Properties("sValue").Value
                 End If
 

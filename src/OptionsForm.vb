@@ -54,8 +54,7 @@ Public Class OptionsForm
     End Sub
 
     Private Sub btn_XMLFileBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_XMLFileBrowse.Click
-        Dim result As DialogResult = FB_FolderBrowser.ShowDialog()
-        If result = DialogResult.OK Then
+        If FB_FolderBrowser.ShowDialog() = DialogResult.OK Then
             txt_XMLFolder.Text = FB_FolderBrowser.SelectedPath
         End If
     End Sub
@@ -169,9 +168,8 @@ Public Class OptionsForm
             ofd.DefaultExt = "exe"
             ofd.Title = "VNC location"
             ofd.Filter = "Exe files (*.exe)|*.exe"
-            Dim result As DialogResult = ofd.ShowDialog()
-            If result = DialogResult.OK Then
-                txt_VncViewerLoc.Text = ofd.FileName.ToString
+            If ofd.ShowDialog() = DialogResult.OK Then
+                txt_VncViewerLoc.Text = ofd.FileName
             End If
         End Using
     End Sub
@@ -227,9 +225,8 @@ Public Class OptionsForm
             ofd.DefaultExt = "exe"
             ofd.Title = "WMI Query Builder location"
             ofd.Filter = "WMI Query Builder.exe|WMI Query Builder.exe"
-            Dim result As DialogResult = ofd.ShowDialog()
-            If result = DialogResult.OK Then
-                txt_WMIQB.Text = ofd.FileName.ToString
+            If ofd.ShowDialog() = DialogResult.OK Then
+                txt_WMIQB.Text = ofd.FileName
             End If
         End Using
     End Sub
@@ -239,9 +236,8 @@ Public Class OptionsForm
             ofd.DefaultExt = "exe"
             ofd.Title = "rctrlx.exe location"
             ofd.Filter = "rctrlx.exe|rctrlx.exe"
-            Dim result As DialogResult = ofd.ShowDialog()
-            If result = DialogResult.OK Then
-                txt_RemoteExecLoc.Text = ofd.FileName.ToString
+            If ofd.ShowDialog() = DialogResult.OK Then
+                txt_RemoteExecLoc.Text = ofd.FileName
             End If
         End Using
     End Sub

@@ -113,12 +113,10 @@ Partial Public Class ScheduledTasksForm
             If String.IsNullOrEmpty(txt_TaskParameters.Text) = False Then
                 task.Parameters = txt_TaskParameters.Text
             End If
-            Dim SelectedRadioButton As RadioButton = GetSelectedRadioButton(Me.gb_TaskType)
-            Dim RadioButtonText As String = SelectedRadioButton.Text
 
             ' The cases match the radio buttons' text exactly. A button whose text differs matches
             ' no case, so bln_taskConfigured stays False and the task is not saved.
-            Select Case RadioButtonText
+            Select Case GetSelectedRadioButton(Me.gb_TaskType).Text
                 Case "Diário"
                     CreateDailyTask(task)
 

@@ -73,7 +73,7 @@ Partial Public Class ScheduledTasksForm
     Private flags As TaskFlags
 
     ''' <summary>
-    ''' Starts False when the form is created, and nothing in this class sets it.
+    ''' Starts False when the form is created; each Create sets it once the trigger is configured.
     ''' </summary>
     Private bln_taskConfigured As Boolean
     Private bln_DeleteWhenDone As Boolean

@@ -16,7 +16,6 @@ Friend NotInheritable Class SoftwareRoutines
     Public Shared objManagementBaseObject As ManagementBaseObject
 
     Private Sub New()
-        Dim ww As WMIWrapper = NewMainForm.WW
     End Sub
 
     Public Shared Sub GetSoftwareInfo()
@@ -34,8 +33,6 @@ Friend NotInheritable Class SoftwareRoutines
         Dim quietuninstall As String = String.Empty
         NewMainForm.lv_Software.Items.Clear()
         NewMainForm.lv_Software.Update()
-
-        Dim registry As Microsoft.Win32.RegistryKey = Nothing
 
         'https://msdn.microsoft.com/en-us/library/windows/desktop/aa390389(v=vs.85).aspx
         Try
@@ -110,7 +107,7 @@ Friend NotInheritable Class SoftwareRoutines
         End If
 
         ' A row must be selected in lv_Software. softname is used only for logging.
-        Dim cmdtolaunch As String = NewMainForm.lv_Software.SelectedItems(0).SubItems(4).Text.ToString
+        Dim cmdtolaunch As String = NewMainForm.lv_Software.SelectedItems(0).SubItems(4).Text
         If cmdtolaunch = "N/A" Then
             MessageBox.Show("Este aplicativo não pode ser desinstalado remotamente", "Não pode desinstalar", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -142,8 +139,8 @@ Friend NotInheritable Class SoftwareRoutines
 
     Public Shared Sub Uninstall_Silent(ByVal name As String)
         Dim quietuninstall As String
-        Dim uninstall As String = NewMainForm.lv_Software.SelectedItems(0).SubItems(4).Text.ToString
-        quietuninstall = NewMainForm.lv_Software.SelectedItems(0).SubItems(5).Text.ToString
+        Dim uninstall As String = NewMainForm.lv_Software.SelectedItems(0).SubItems(4).Text
+        quietuninstall = NewMainForm.lv_Software.SelectedItems(0).SubItems(5).Text
 
         ' Same msiexec rewrite as above, plus /qn. Any other entry uses column 5 unchanged.
         If uninstall.ToLower(CultureInfo.CurrentCulture).StartsWith("msiexec") Then

@@ -232,8 +232,8 @@ Public NotInheritable Class WMIWrapper
             WriteLog("WMI error: Access denied")
 
         Catch ex As Exception
-            WriteLog("WMI Connection Problem: " & ex.Message.ToString)
-            MessageBox.Show("WMI Connection Problem: " & ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            WriteLog("WMI Connection Problem: " & ex.Message)
+            MessageBox.Show("WMI Connection Problem: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             NewMainForm.UpdateStatusStripLabel("WMI Connection Error!")
             NewMainForm.Cursor = Cursors.Default
         End Try

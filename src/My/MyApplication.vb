@@ -108,7 +108,7 @@ Namespace My
         Private Sub MyApplication_StartupNextInstance(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
             MainForm = MainForm
             Try
-                My.Forms.NewMainForm.ComputerBeingScanned = e.CommandLine(1).ToString()
+                My.Forms.NewMainForm.ComputerBeingScanned = e.CommandLine(1)
                 My.Forms.NewMainForm.TryMachineScan()
             Catch ex As Exception
             End Try
