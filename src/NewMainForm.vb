@@ -1,7 +1,4 @@
-Imports XManager.STAFunctions
-Imports XManager.Functions
 Imports XManager.CustomActionFrame
-Imports XManager.SystemInfo
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class NewMainForm
