@@ -17,16 +17,19 @@ Namespace My
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
         If My.Application.SaveMySettingsOnExit Then
-            ' Mono writes a setting still at its default as an empty value, which the next start
-            ' would read in place of the default, so each setting is given its own value first.
-            For Each value As Global.System.Configuration.SettingsPropertyValue In My.Settings.PropertyValues
-                value.PropertyValue = value.PropertyValue
-            Next
             My.Settings.Save()
         End If
     End Sub
 #End If
 #End Region
+
+        ' Mono writes a setting still at its default as an empty value, which the next start would
+        ' read in place of the default, so each setting is given its own value before any save.
+        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each value As Global.System.Configuration.SettingsPropertyValue In PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+        End Sub
         
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
